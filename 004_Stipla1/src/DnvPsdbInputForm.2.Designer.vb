@@ -1,0 +1,52 @@
+Partial Class DnvPsdbInputForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lvwResult As System.Windows.Forms.ListView
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents dgvInput As System.Windows.Forms.DataGridView
+    Friend WithEvents tabDatabase As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtnBucklYield As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtnYield As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtBuckl As System.Windows.Forms.RadioButton
+    Friend WithEvents chkOptZ As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProj As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnExcel As System.Windows.Forms.Button
+    Friend WithEvents chkStiffRec As System.Windows.Forms.CheckBox
+    Friend WithEvents btnSetting As System.Windows.Forms.Button
+    Friend WithEvents btnSection As System.Windows.Forms.Button
+    Friend WithEvents YieldStrengthBox As System.Windows.Forms.TextBox
+    Friend WithEvents MaterialCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Material As System.Windows.Forms.GroupBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnDelete As System.Windows.Forms.Button
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnDown As System.Windows.Forms.Button
+    Friend WithEvents btnUp As System.Windows.Forms.Button
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblSafety As System.Windows.Forms.Label
+    Friend WithEvents lblStiffener1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuRec1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRec2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRec3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRec4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRec5 As System.Windows.Forms.ToolStripMenuItem
+End Class
