@@ -369,4 +369,44 @@ Public Module GlobalProfile200
 
     End Sub
 
+    ''' <summary>
+    ''' Ids of the welded sections and the flat bar
+    ''' </summary>
+    Public Enum Pid
+        Prof201 = 201
+        Prof202 = 202
+        Prof210 = 210
+        Prof220 = 220
+        Prof221 = 221
+        Prof230 = 230
+        Prof232 = 232
+        Prof301 = 301
+    End Enum
+
+    ''' <summary>
+    ''' Area, centroid (eyel from the vertical centre line, ezel from the bottom) and second moments
+    ''' of area about the centroid from the rectangles in prof.Rect
+    ''' </summary>
+    Public Function CalcRect(prof As GlobalProfile.sProf) As GlobalProfile.sProf
+        Dim A, Ay, Az, Iy, Iz As Double
+        For Each r As GlobalProfile.sRect In prof.Rect
+            A += r.b * r.h
+            Ay += r.b * r.h * (r.y + r.b / 2.0)
+            Az += r.b * r.h * (r.z + r.h / 2.0)
+        Next
+        If A = 0 Then Return prof
+        prof.Ax = A
+        prof.eyel = Ay / A
+        prof.ezel = Az / A
+        For Each r As GlobalProfile.sRect In prof.Rect
+            Iy += r.b * r.h ^ 3 / 12.0 + r.b * r.h * (r.z + r.h / 2.0 - prof.ezel) ^ 2
+            Iz += r.h * r.b ^ 3 / 12.0 + r.b * r.h * (r.y + r.b / 2.0 - prof.eyel) ^ 2
+        Next
+        prof.Iy = Iy
+        prof.Iz = Iz
+        prof.ey = prof.eyel
+        prof.ez = prof.ezel
+        Return prof
+    End Function
+
 End Module

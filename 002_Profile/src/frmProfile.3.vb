@@ -203,7 +203,7 @@ Partial Public Class frmProfile
                     Case 210
                         lvwWelded.Items.Item(3).Selected = True
                     Case 301
-                        lvwWelded.Items.Item(4).Selected = True
+                        lvwWelded.Items.Item(3).Selected = True
                 End Select
                 lvwWelded.Select()
                 Me.ActiveControl = lvwWelded

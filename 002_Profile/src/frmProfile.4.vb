@@ -320,7 +320,7 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
     End Sub
 
 
-    Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pic1.Click
 
 
         ' Preview renders through the same PrintDocument1 PrintPage handler as real printing.
@@ -676,7 +676,7 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
     ''' <summary>
     ''' Stripes odd rows in Gainsboro while the default drawing does the rest.
     ''' </summary>
-    Private Sub lvwProfList_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs)
+    Private Sub lvwProfList_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lvwProfCap.DrawItem
         e.DrawDefault = True
         ' Draw the default background
         e.DrawDefault = True

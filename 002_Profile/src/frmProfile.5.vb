@@ -3,7 +3,6 @@ Imports Globals
 Partial Public Class frmProfile
     Inherits System.Windows.Forms.Form
 
-    Delegate Sub ShowPrintDialogDelegate()
 
 Private Sub TabPage4_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
 

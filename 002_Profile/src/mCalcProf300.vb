@@ -3,7 +3,7 @@ Imports Globals.GlobalProfile300
 Imports Globals.GlobalProfile
 Imports Globals.GlobalConstants
 Imports Globals.GlobalMaterial
-Imports Globals.GlobalVariables
+Imports GlobalVariables = Globals.GlobalVariables
 Imports System.Math
 
 ''' <summary>

@@ -176,8 +176,8 @@ Public Class cPrintStipla
         '
         GlobalWritePrint.A4.Row = GlobalWritePrint.A4.Row + GlobalWritePrint.A4.RowHeight_A10
         ' date1 is reused for the version and time texts. "#0.0" always shows one decimal, so 2
-        ' prints as 2.0, and infoStruprog follows after a slash.
-        date1 = "Version: " + Format(dnvPS.ProgVersion, "#0.0") + "  / " + GlobalMain.Main.infoStruprog
+        ' prints as 2.0, and infoPeltaza follows after a slash.
+        date1 = "Version: " + Format(dnvPS.ProgVersion, "#0.0") + "  / " + GlobalMain.Main.infoPeltaza
         prgr.DrawString(date1, GlobalWritePrint.Font_A10, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.LeftMargin, GlobalWritePrint.A4.Row)
         ' {0:T} uses the long time pattern of the current culture.
         date1 = "Time: " + String.Format("{0:T}", DateTime.Now)
@@ -220,7 +220,7 @@ Public Class cPrintStipla
         '*** Row 3 ***
         '
         GlobalWritePrint.A4.Row = GlobalWritePrint.A4.Row + GlobalWritePrint.A4.RowHeight_A10
-        date1 = "Version: " + Format(GlobalMain.Main.ProgVersion, "#0.0") + "  / " + GlobalMain.Main.infoStruprog
+        date1 = "Version: " + Format(GlobalMain.Main.ProgVersion, "#0.0") + "  / " + GlobalMain.Main.infoPeltaza
         prgr.DrawString(date1, GlobalWritePrint.Font_A10, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.LeftMargin, GlobalWritePrint.A4.Row)
         date1 = "Time: " + String.Format("{0:T}", DateTime.Now)
         prgr.DrawString(date1, GlobalWritePrint.Font_A10, GlobalWritePrint.Blackbrush, RightMar, GlobalWritePrint.A4.Row)

@@ -15,7 +15,7 @@ Partial Public Class DnvPsdbInputForm
     Public Sub New()
 
         InitializeComponent()
-        respProgram = 410
+        Main.respProgram = 410
         Dim osInfo As OperatingSystem = Environment.OSVersion
         ' Only OS major version 6 or above calls SetProcessDPIAware; older versions keep default
         ' scaling.
@@ -37,8 +37,8 @@ Partial Public Class DnvPsdbInputForm
 
         manager.LoadRecentFiles()
         Call UpdateRecentFile()
-        ProgHeading = ProgNameDatabaseDNVPS & ": " & FileNameDNVPSDB
-        Me.Text = ProgHeading
+        Main.ProgHeading = Main.ProgNameDatabaseDNVPS & ": " & Main.FileNameDNVPSDB
+        Me.Text = Main.ProgHeading
         Initializing = False
     End Sub
 

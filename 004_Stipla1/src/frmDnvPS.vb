@@ -1266,6 +1266,7 @@ Public Class frmDnvPS
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnDatabase.Click
         Dim result As DialogResult = (New DnvPsdbInputForm).ShowDialog(Me)
+        Main.respProgram = enumProgram.DnvPS
         UpdateCalc()
         WriteInput()
     End Sub

@@ -114,7 +114,7 @@ Public Class frmDnvP1
         'update other forms
 
         For Each fmw As Form In Application.OpenForms
-
+            fmw.Refresh()
         Next
 
 

@@ -50,7 +50,7 @@ Partial Public Module mcalcDnvPS
             responsefpp = 1
         End If
 
-        E = MatSteel.Ek
+        GlobalParameter.E = MatSteel.Ek
 
         If SetupStipla.respStiffShear = True Then
             response_shear = 1
@@ -237,7 +237,7 @@ Partial Public Module mcalcDnvPS
         ' Plate slenderness for longitudinal compression. Above 0.673 the reduction
         ' (lam-0.22)/lam^2 applies; it is about 1.0 at 0.673, so the two branches meet. For
         ' example sp1 800, t 10, fyp 355 and E 210000 give lam about 1.73 and mgb about 0.51.
-        lamfs = 0.525 * sp1 / t * Sqrt(fyp / E)
+        lamfs = 0.525 * sp1 / t * Sqrt(fyp / GlobalParameter.E)
         If lamfs > 0.673 Then ' elasto-plastic
             mgb = (lamfs - 0.22) / (lamfs ^ 2)
         Else ' elastic
@@ -268,7 +268,7 @@ Partial Public Module mcalcDnvPS
         ' Transverse slenderness uses 1.1 instead of 0.525. sigycp is a column-curve reduction
         ' with imperfection factor 0.21: it is 1 up to lamfsk 0.2 and follows a simple closed form
         ' from 2 upward.
-        lamfsk = 1.1 * sp1 / t * Sqrt(fyp / E)
+        lamfsk = 1.1 * sp1 / t * Sqrt(fyp / GlobalParameter.E)
 
         a1c = 0.21 * (lamfsk - 0.2)
         If lamfsk <= 0.2 Then
@@ -285,7 +285,7 @@ Partial Public Module mcalcDnvPS
         ' sigyR1 blends sigycp toward 1 by c = 1.3*t/l*sqrt(E/fyp), so spans that are short
         ' relative to thickness keep more transverse capacity. With t 10, l 3000 and fyp 355, c is
         ' about 0.105. The result is then scaled by yield and the pressure factor.
-        sigyR1 = (1.3 * t / l * Sqrt(E / fyp) + sigycp * (1.0 - 1.3 * t / l * Sqrt(E / fyp))) * fyp * q1x 'editing by Faulkner
+        sigyR1 = (1.3 * t / l * Sqrt(GlobalParameter.E / fyp) + sigycp * (1.0 - 1.3 * t / l * Sqrt(GlobalParameter.E / fyp))) * fyp * q1x 'editing by Faulkner
 
         Dim cy1 As Single
         ' Negative SigySd uses the closed form in the ratio SigySd/fyp, which gives 1 at zero
@@ -314,7 +314,7 @@ Partial Public Module mcalcDnvPS
         se1 = sp1 * mgb * cy1
 
         ' Plate 2
-        lamfs = 0.525 * sp2 / t * Sqrt(fyp / E)
+        lamfs = 0.525 * sp2 / t * Sqrt(fyp / GlobalParameter.E)
         If lamfs > 0.673 Then ' elasto-plastic
             mgb = (lamfs - 0.22) / (lamfs ^ 2)
         Else ' elastic
@@ -335,7 +335,7 @@ Partial Public Module mcalcDnvPS
 
         If q1x < 0 Then q1x = 0
 
-        lamfsk = 1.1 * sp2 / t * Sqrt(fyp / E)  ' needed to check if collapse limit state for 7.15 (reduce yield if large inplane buckling)
+        lamfsk = 1.1 * sp2 / t * Sqrt(fyp / GlobalParameter.E)  ' needed to check if collapse limit state for 7.15 (reduce yield if large inplane buckling)
         a1c = 0.21 * (lamfsk - 0.2)
         If lamfsk <= 0.2 Then
             sigycp = 1.0
@@ -348,7 +348,7 @@ Partial Public Module mcalcDnvPS
             End If
         End If
 
-        sigyR2 = (1.3 * t / l * Sqrt(E / fyp) + sigycp * (1.0 - 1.3 * t / l * Sqrt(E / fyp))) * fyp * q1x ' editing by Faulkner
+        sigyR2 = (1.3 * t / l * Sqrt(GlobalParameter.E / fyp) + sigycp * (1.0 - 1.3 * t / l * Sqrt(GlobalParameter.E / fyp))) * fyp * q1x ' editing by Faulkner
 
 
         Dim cy2 As Single
@@ -381,7 +381,7 @@ Partial Public Module mcalcDnvPS
         ' reversed: positive SigySd uses the closed form. On failure the routine warns and returns
         ' without changing the record.
         If responsestiff = 8 Then
-            lamfs = 0.525 * sp3 / t * Sqrt(fyp / E)
+            lamfs = 0.525 * sp3 / t * Sqrt(fyp / GlobalParameter.E)
             If lamfs > 0.673 Then ' elasto-plastic
                 mgb = (lamfs - 0.22) / (lamfs ^ 2)
             Else ' elastic
@@ -401,7 +401,7 @@ Partial Public Module mcalcDnvPS
             End If
 
             If q1x < 0 Then q1x = 0
-            lamfsk = 1.1 * sp3 / t * Sqrt(fyp / E)  ' needed to check if collapse limit state for 7.15 (reduce yield if large inplane buckling)
+            lamfsk = 1.1 * sp3 / t * Sqrt(fyp / GlobalParameter.E)  ' needed to check if collapse limit state for 7.15 (reduce yield if large inplane buckling)
             a1c = 0.21 * (lamfsk - 0.2)
             If lamfsk <= 0.2 Then
                 sigycp = 1.0
@@ -414,7 +414,7 @@ Partial Public Module mcalcDnvPS
                 End If
             End If
 
-            sigyR3 = (1.3 * t / l * Sqrt(E / fyp) + sigycp * (1.0 - 1.3 * t / l * Sqrt(E / fyp))) * fyp * q1x ' editing by Faulkner
+            sigyR3 = (1.3 * t / l * Sqrt(GlobalParameter.E / fyp) + sigycp * (1.0 - 1.3 * t / l * Sqrt(GlobalParameter.E / fyp))) * fyp * q1x ' editing by Faulkner
 
 
             Dim Cy3 As Single

@@ -1,4 +1,4 @@
-Public Module mGlobalProfile300
+Public Module GlobalProfile300
     Public Prof300, Prof301 As GlobalProfile.sProf
 
     Public Sub StartProfiles300()
@@ -36,5 +36,11 @@ Public Module mGlobalProfile300
         ' Prof300 takes the flat bar's values only after Prof301 has been completely filled.
         Prof300 = Prof301
     End Sub
+
+    Public Enum Pid
+        Prof303 = 303
+        Prof310 = 310
+        Prof320 = 320
+    End Enum
 
 End Module

@@ -1,0 +1,11 @@
+''' <summary>
+''' Modeless information window on the girder shear capacity models, opened from frmSetupStipla. It
+''' only shows text; Close, or Escape through CancelButton, closes it.
+''' </summary>
+Public Class frmInfoShearCapacityGirder
+
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,64 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once per test run and answers the modal windows that a job opens.
+''' </summary>
+Public Module TestSupport
+
+    Private Started As Boolean
+
+    Public Sub StartOnce()
+        If Started Then Return
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath(), "stipla-tests-" & Process.GetCurrentProcess().Id))
+        Stipla1.StiplaStart.StartStipla1(GlobalStipla.enumProgram.Dnv)
+        Started = True
+    End Sub
+
+    ''' <summary>
+    ''' Runs action. Each message box that opens meanwhile is closed and its text returned; any
+    ''' other modal window is handed once to answer, or closed when there is none.
+    ''' </summary>
+    Public Function WithDialogs(action As Action, Optional answer As Action(Of Form) = Nothing) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim answered As New HashSet(Of Form)
+        Dim ticker As New Timer With {.Interval = 100}
+        AddHandler ticker.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If Not f.Modal OrElse answered.Contains(f) Then Continue For
+                    answered.Add(f)
+                    If f.GetType().Name = "MessageBoxForm" Then
+                        messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)).Trim())
+                        f.Close()
+                    ElseIf answer IsNot Nothing Then
+                        answer(f)
+                    Else
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        ticker.Start()
+        Try
+            action()
+        Finally
+            ticker.Stop()
+            ticker.Dispose()
+        End Try
+        Return messages
+    End Function
+
+    ''' <summary>
+    ''' Types text into a box and leaves it, as a user does, so that its Validated handler runs.
+    ''' </summary>
+    Public Sub Enter(box As TextBox, text As String)
+        box.Focus()
+        box.Text = text
+        Dim m = GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance)
+        m.Invoke(box, {EventArgs.Empty})
+    End Sub
+
+End Module
