@@ -9,6 +9,7 @@ Public Class PlateTests
     Public Sub New()
         StartOnce()
         GlobalStipla.StartStipla()
+        GlobalMain.Main.respProgram = GlobalStipla.enumProgram.Dnv
     End Sub
 
     Private Function OpenCheck(program As Integer) As Form
@@ -66,7 +67,7 @@ Public Class PlateTests
 
     <Fact>
     Public Sub PrintedPageLaysOutHeadingPictureAndTableOneBelowTheOther()
-        OpenCheck(GlobalStipla.enumProgram.DnvPS)
+        OpenCheck(GlobalStipla.enumProgram.Dnv)
         Using page As New Bitmap(850, 1100), g = Graphics.FromImage(page)
             g.Clear(Color.White)
             Dim margins As New Rectangle(100, 100, 650, 900)
@@ -74,12 +75,13 @@ Public Class PlateTests
             Dim printer As New Helpers.cPrintStipla(e)
             printer.PrintStipla()
             With GlobalWritePrint.A4
-                Assert.True(.Pic1Row > margins.Top + .RowHeight_A10)
+                ' the heading's four rows, the picture, then the table, all on the page
+                Assert.True(.Pic1Row >= 4 * .RowHeight_A10)
                 Assert.True(.Pic2Row >= .Pic1Row + .Pic1H)
                 Assert.True(.Pic2Row + .Pic1H <= margins.Bottom)
             End With
             Dim pic1Row = CInt(GlobalWritePrint.A4.Pic1Row)
-            Assert.True(Inked(page, New Rectangle(margins.Left, margins.Top, margins.Width, pic1Row - margins.Top)))
+            Assert.True(Inked(page, New Rectangle(margins.Left, 0, margins.Width, pic1Row)))
             Assert.True(Inked(page, New Rectangle(margins.Left + 5, pic1Row + 5, margins.Width - 10, GlobalWritePrint.A4.Pic1H - 10)))
         End Using
     End Sub

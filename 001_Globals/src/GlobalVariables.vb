@@ -88,6 +88,7 @@ Public Module GlobalVariables
     Public mTextBox As Globals.GlobalWritePrint.smText
     Public mTextX As Single = 0
     Public mTextY As Single = 0
+    Public OrigoX, OrigoY As Single 'Ursprung der zuletzt gezeichneten Profilskizze
 
     Public Const sin15 As Single = 0.25882
     Public Const cos15 As Single = 0.96593

@@ -16,15 +16,19 @@ Public Module mDrawProfile
             Case 101, 102, 103, 104, 105, 131, 132, 141, 142, 143, 144, 161, 162, 163, 164, 165
                 Dim cDP As New cDrawProf100(bmA, FontSz, g)
                 cDP.DrawProf100(prof)
+                GlobalVariables.OrigoX = cDP.OrigoX : GlobalVariables.OrigoY = cDP.OrigoY
             Case 151, 152, 153
                 Dim cDP As New cDrawProf300(bmA, FontSz, g)
                 cDP.DrawProf300(prof)
+                GlobalVariables.OrigoX = cDP.OrigoX : GlobalVariables.OrigoY = cDP.OrigoY
             Case 201, 202, 210, 220, 221, 230, 232
                 Dim cDP As New cDrawProf200(bmA, FontSz, g)
                 cDP.DrawProf200(prof)
+                GlobalVariables.OrigoX = cDP.OrigoX : GlobalVariables.OrigoY = cDP.OrigoY
             Case 301
                 Dim cDP As New cDrawProf300(bmA, FontSz, g)
                 cDP.DrawProf300(prof)
+                GlobalVariables.OrigoX = cDP.OrigoX : GlobalVariables.OrigoY = cDP.OrigoY
         End Select
     End Sub
 End Module

@@ -18,7 +18,7 @@ Public NotInheritable Class StiplaStart
 
         ' Die mitgelieferten Tabellen in den Datenordner kopieren, wenn sie dort fehlen
         Directory.CreateDirectory(GlobalMain.Main.ProgramDatafolder)
-        For Each dataFile As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "Data"))
+        For Each dataFile As String In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(GetType(StiplaStart).Assembly.Location), "Data"))
             Dim target As String = GlobalMain.Main.ProgramDatafolder & Path.GetFileName(dataFile)
             If Not File.Exists(target) Then File.Copy(dataFile, target)
         Next
