@@ -51,6 +51,9 @@ Public Class GlobalsTests
             New GlobalProfile.sRect With {.b = 100, .h = 20, .y = -50, .z = 200}}
         prof = GlobalProfile200.CalcRect(prof)
         Assert.Equal(4000.0F, prof.Ax)
+        Assert.Equal(2000.0F, prof.Az)
+        Assert.Equal(100.0F, prof.bmax)
+        Assert.Equal(220.0F, prof.hmax)
         Assert.Equal(155.0F, prof.ezel, 3)
         Assert.Equal(0.0F, prof.eyel, 3)
         ' 10*200^3/12 + 2000*55^2 + 100*20^3/12 + 2000*55^2

@@ -384,18 +384,28 @@ Public Module GlobalProfile200
     End Enum
 
     ''' <summary>
-    ''' Area, centroid (eyel from the vertical centre line, ezel from the bottom) and second moments
-    ''' of area about the centroid from the rectangles in prof.Rect
+    ''' Area, shear area of the upright rectangles, weight, bounding box, centroid (eyel from the
+    ''' vertical centre line, ezel from the bottom) and second moments of area about the centroid
+    ''' from the rectangles in prof.Rect
     ''' </summary>
     Public Function CalcRect(prof As GlobalProfile.sProf) As GlobalProfile.sProf
         Dim A, Ay, Az, Iy, Iz As Double
+        prof.Az = 0
+        prof.ymin = Single.MaxValue : prof.zmin = Single.MaxValue
+        prof.ymax = Single.MinValue : prof.zmax = Single.MinValue
         For Each r As GlobalProfile.sRect In prof.Rect
             A += r.b * r.h
             Ay += r.b * r.h * (r.y + r.b / 2.0)
             Az += r.b * r.h * (r.z + r.h / 2.0)
+            If r.h > r.b Then prof.Az += r.b * r.h
+            prof.ymin = Math.Min(prof.ymin, r.y) : prof.ymax = Math.Max(prof.ymax, r.y + r.b)
+            prof.zmin = Math.Min(prof.zmin, r.z) : prof.zmax = Math.Max(prof.zmax, r.z + r.h)
         Next
         If A = 0 Then Return prof
+        prof.bmax = prof.ymax - prof.ymin
+        prof.hmax = prof.zmax - prof.zmin
         prof.Ax = A
+        prof.g = A * GlobalMaterial.MatSteel.dens / 1000000.0 'kg/m
         prof.eyel = Ay / A
         prof.ezel = Az / A
         For Each r As GlobalProfile.sRect In prof.Rect

@@ -16,7 +16,7 @@ Namespace Global.Material
         ''' Gives the section the material mat, with the yield strength for its thickest part.
         ''' </summary>
         Public Function CalcMaterialProf(prof As Globals.GlobalProfile.sProf, mat As Globals.GlobalMaterial.sMat) As Globals.GlobalProfile.sProf
-            Dim tmax As Single = Math.Max(prof.t, Math.Max(prof.tf, prof.tw))
+            Dim tmax As Single = {prof.t, prof.tf, prof.tf1, prof.tf2, prof.tw}.Max()
             prof.Mat = CalcMat(mat, tmax)
             prof.fyk = prof.Mat.fyk
             prof.fuk = BandOf(prof.Mat, tmax).fuk

@@ -82,11 +82,14 @@ Partial Public Class frmProfile
     End Sub
 
     ''' <summary>
-    ''' Open Default: reads the default list file into ProfListSteel and shows it in the list box.
+    ''' Open Default: reads the default list file into ProfListSteel, shows it in the list box and
+    ''' shows its first entry as a click on it does, so the boxes edit the section that is current.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         GlobalProfile.ReadProfListSteel()
         writelboxProfList()
+        lboxProfList.SelectedIndex = 0
+        lboxProfList_Click(sender, e)
     End Sub
 
     ''' <summary>
