@@ -7,13 +7,14 @@ Imports System.Reflection
 Public Class DialogTests
     Implements IDisposable
 
-    Private ReadOnly SavedMat As GlobalMaterial.sMat
+    Private ReadOnly SavedMat, SavedSection As GlobalMaterial.sMat
     Private ReadOnly SavedSetup As GlobalSetupStipla.sSetupStipla
 
     Public Sub New()
         StartOnce()
         GlobalStipla.StartStipla()
         SavedMat = GlobalMaterial.MatSteel
+        SavedSection = GlobalMaterial.MatSection
         SavedSetup = GlobalSetupStipla.SetupStipla
     End Sub
 
@@ -22,6 +23,7 @@ Public Class DialogTests
             File.Delete(GlobalMain.Main.ProgramDatafolder & name)
         Next
         GlobalMaterial.MatSteel = SavedMat
+        GlobalMaterial.MatSection = SavedSection
         GlobalSetupStipla.SetupStipla = SavedSetup
         GlobalStipla.StartStipla()
     End Sub

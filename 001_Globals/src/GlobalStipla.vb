@@ -176,7 +176,7 @@ Public Module GlobalStipla
 
         dnvG = NewStipla("DNV G: Girder", "Buckling of girder, DNV-RP-C201 Ch 7")
         With dnvG
-            .l1 = 3000 : .l2 = 3000 : .lg = 6000 : .lp = 3000 : .lt = 6000 : .s = 700 : .t = 12
+            .l1 = 3000 : .l2 = 3000 : .lg = 6000 : .lp = 6000 : .lt = 6000 : .s = 700 : .t = 12
             .sigx1 = 100 : .sigx2 = 100 : .sigx3 = 100
             .sigy1 = 20 : .sigy2 = 20 : .sigy3 = 20
             .tau1 = 20 : .tau2 = 20 : .tau3 = 20
@@ -196,7 +196,7 @@ Public Module GlobalStipla
     ''' A result record whose text arrays all have the slots 0 to 6
     ''' </summary>
     Private Function NewResult(Of T As Structure)() As T
-        Dim res As Object = New T
+        Dim res As ValueType = New T
         For Each f As Reflection.FieldInfo In GetType(T).GetFields()
             f.SetValue(res, New String(6) {})
         Next

@@ -97,11 +97,12 @@ Public Module mCalcProf200
                 prof.tf = prof.dimRecord(3).inp
                 prof.Name = "TG " & prof.h & "x" & prof.b & "x" & prof.tw & "x" & prof.tf
 
-            ' A flat bar needs only height and thickness; the width fields keep whatever they
-            ' held.
+            ' A flat bar needs only height and thickness; its width b, which CalcProf300 and the
+            ' drawing read, is the thickness.
             Case GlobalProfile200.Pid.Prof301
                 prof.h = prof.dimRecord(0).inp
                 prof.t = prof.dimRecord(1).inp
+                prof.b = prof.t
                 prof.Name = "Fb " & prof.h & "x" & prof.t
 
         End Select

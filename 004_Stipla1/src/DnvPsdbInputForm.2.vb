@@ -17,9 +17,9 @@ Partial Public Class DnvPsdbInputForm
         InitializeComponent()
         Main.respProgram = 410
         Dim osInfo As OperatingSystem = Environment.OSVersion
-        ' Only OS major version 6 or above calls SetProcessDPIAware; older versions keep default
-        ' scaling.
-        If osInfo.Version.Major >= 6 Then
+        ' Only Windows of major version 6 or above calls SetProcessDPIAware; older versions and
+        ' other systems keep default scaling.
+        If osInfo.Platform = PlatformID.Win32NT AndAlso osInfo.Version.Major >= 6 Then
             Call SetProcessDPIAware()
         End If
 
@@ -72,8 +72,9 @@ Partial Public Class DnvPsdbInputForm
 
 
     Private Sub frmDatabasePS_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Call WriteInput()
+        ' Columns first: the check box that WriteInput sets recalculates and fills the grid.
         Call WriteDataGridView()
+        Call WriteInput()
         Call FillDataGridView()
         ' UpdateCalc runs before WritelvwResult, which reads ResPSList for every row.
         Call UpdateCalc()

@@ -100,7 +100,8 @@ Partial Public Class DnvPsdbInputForm
             .EnableHeadersVisualStyles = False
             .ColumnHeadersDefaultCellStyle.BackColor = Color.LightGreen
             ' Clearing first means a repeated call rebuilds the columns instead of appending a
-            ' second set.
+            ' second set. The rows go first, as Mono fails to clear the columns under them.
+            .Rows.Clear()
             .Columns.Clear()
 
             txtColumn.HeaderText = "Id"
@@ -225,6 +226,8 @@ Partial Public Class DnvPsdbInputForm
             dgvInput.Rows(i).Cells(13).Value = Format(InpStipls.tau2, "#0")
             dgvInput.Rows(i).Cells(14).Value = Format(InpStipls.p2, "#0.000")
         Next
+        ' The cell already in edit (Mono starts it on the first row added) shows the values written.
+        dgvInput.RefreshEdit()
         ' Only the first row's s2 cell is locked.
         With dgvInput.Rows(0).Cells(4)
             .ReadOnly = True
@@ -312,8 +315,9 @@ Partial Public Class DnvPsdbInputForm
         If GlobalStipla.dnvPSDB.respStiffRec = True Then chkStiffRec.Checked = True Else chkStiffRec.Checked = False
         If GlobalStipla.dnvPSDB.respOptZ = True Then chkOptZ.Checked = True Else chkOptZ.Checked = False
 
-        ' 0 selects buckling, 1 selects buckling and yield, and any other value selects yield.
-        If GlobalStipla.dnvPSDB.respCalc = 0 Then rbtBuckl.Checked = True Else If GlobalStipla.dnvPSDB.respCalc = 1 Then rbtnBucklYield.Checked = True Else rbtnYield.Checked = True
+        ' 0 selects buckling, 1 selects yield, and any other value selects buckling and yield, as
+        ' the buttons' Click handlers set them.
+        If GlobalStipla.dnvPSDB.respCalc = 0 Then rbtBuckl.Checked = True Else If GlobalStipla.dnvPSDB.respCalc = 1 Then rbtnYield.Checked = True Else rbtnBucklYield.Checked = True
 
 
         ' LRFD shows gm and WSD shows n0Basic, both to two decimals; for example, gm = 1.15 gives

@@ -10,8 +10,8 @@ Partial Public Class DnvPsdbInputForm
 	''' Checks each edited cell against its column's limits and stores the parsed number in the
 	''' matching field of the row's entry in dnvPSDBList. Setting e.Cancel keeps the user in the
 	''' cell until the value passes. Rows are located through CurrentCell, and the typed text is
-	''' read from the cell's Value, which the dirty-state handler commits as edits happen; only
-	''' column 0 uses e.FormattedValue.
+	''' read from e.FormattedValue, as the cell's Value still holds the old text when Mono
+	''' validates.
 	''' </summary>
 	Private Sub dgvInput_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvInput.CellValidating
 		If Initializing Then Exit Sub
@@ -25,7 +25,7 @@ Partial Public Class DnvPsdbInputForm
 
 		Dim psdbEntry As sStipla
 
-		value = dgvInput.Rows(e.RowIndex).Cells(e.ColumnIndex).Value?.ToString()
+		value = e.FormattedValue?.ToString()
 
 		' Records the edited row in the shared dnvPSDB state, so other code sees which row was
 		' last touched.
@@ -345,11 +345,11 @@ Partial Public Class DnvPsdbInputForm
 				dnvPSDBList.RemoveAt(row + 1)
 			Case 1
 				' The section is found by position: the index of the selected value in the combo's
-				' Items picks the same index in ProfListSteel. This works only while the combo
-				' items are listed in the same order as ProfListSteel.
+				' list of names picks the same index in ProfListSteel. This works only while the
+				' combo items are listed in the same order as ProfListSteel.
 				Dim comboBoxCell = DirectCast(dgvInput.Rows(row).Cells(column), DataGridViewComboBoxCell)
 				Dim comboValue = comboBoxCell.Value
-				Dim comboIndex = comboBoxCell.Items.IndexOf(comboValue)
+				Dim comboIndex = CType(comboBoxCell.DataSource, BindingSource).IndexOf(comboValue)
 				Dim profprof = ProfListSteel(comboIndex)
 				psdbEntry.profPSDB = psdbEntry.profPSDB
 				psdbEntry.profPSDB = profprof
@@ -521,7 +521,7 @@ Partial Public Class DnvPsdbInputForm
 			Case 1
 				Dim comboBoxCell = DirectCast(dgvInput.Rows(row).Cells(column), DataGridViewComboBoxCell)
 				Dim comboValue = comboBoxCell.Value
-				Dim comboIndex = comboBoxCell.Items.IndexOf(comboValue)
+				Dim comboIndex = CType(comboBoxCell.DataSource, BindingSource).IndexOf(comboValue)
 				' Same position-based lookup as in CellEndEdit, so it depends on the same ordering
 				' of the combo items and ProfListSteel.
 				Dim profprof = ProfListSteel(comboIndex)

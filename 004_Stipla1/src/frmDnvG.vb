@@ -433,8 +433,8 @@ Public Class frmDnvG
 
     ''' <summary>
     ''' Opens the continuous/sniped girder dialog as a modal dialog. The current dnvG is held in
-    ''' rGrd and assigned back on Cancel. On OK only UpdateCalc runs, with no WriteInput, so this
-    ''' form's text boxes are not reloaded from the model.
+    ''' rGrd and assigned back on Cancel, then recalculated. On OK only UpdateCalc runs, with no
+    ''' WriteInput, so this form's text boxes are not reloaded from the model.
     ''' </summary>
     Private Sub btnCont_Click(sender As Object, e As EventArgs) Handles btnCont.Click
         Dim result As DialogResult
@@ -460,6 +460,7 @@ Public Class frmDnvG
 
             'restore previous values
             GlobalStipla.dnvG = rGrd
+            UpdateCalc()
 
         End If
     End Sub

@@ -586,7 +586,7 @@ Public Class frmDnvPS
     ''' <summary>
     ''' Opens the continuous/sniped stiffener dialog modally. On OK it clears ResultsOK and
     ''' recalculates without calling WriteInput. On Cancel it assigns dnvPS back to the value
-    ''' captured before the dialog opened.
+    ''' captured before the dialog opened and recalculates, as the dialog has recalculated.
     ''' </summary>
     Private Sub btnCont_Click(sender As Object, e As EventArgs) Handles btnCont.Click
         Dim result As DialogResult
@@ -599,6 +599,7 @@ Public Class frmDnvPS
             UpdateCalc()
         ElseIf result = DialogResult.Cancel Then
             dnvPS = dnvbu
+            UpdateCalc()
         End If
     End Sub
 

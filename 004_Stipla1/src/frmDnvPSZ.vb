@@ -66,9 +66,10 @@ Public Class frmDnvPSZ
         'Don't redraw when only being painted, drawing is only made when you change the size 
     End Sub
 
-    Private Sub Pic2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Pic2.Paint
-        ' Every paint builds a new bitmap, which is how the diagram follows a resize; the Resize
-        ' handler itself does nothing.
+    Private Sub Pic2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+        ' Every paint of the form builds a new bitmap, which is how the diagram follows a resize;
+        ' the Resize handler itself does nothing. Pic2's own paint would repaint without end, as
+        ' setting its picture repaints it.
         Call DrawPic() 'Redraw image
     End Sub
 End Class

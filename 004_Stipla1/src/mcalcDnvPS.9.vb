@@ -128,7 +128,8 @@ Partial Public Module mcalcDnvPS
 
         'Berechnung Spannung in y-Richtung bei Beulberechnung (Kap. 6.1.4)
         psi614 = Sigy2Sd / Sigy1Sd
-        If (psi614 <= -1.5) Then
+        ' Without transverse compression (Sigy1Sd = 0) psi614 is 0/0, and Sigysd614 is 0.
+        If (psi614 <= -1.5) Or Sigy1Sd = 0 Then
             Sigysd614 = 0.0
         Else
             ' With the example above, psi614 = -0.2, giving (0.6 - 0.08) * 100 = 52.

@@ -86,6 +86,8 @@ Public Class frmMaterial
         ' Scientific format with three decimals, for example 210000 shows as 2.100E+5.
         txtEk.Text = Format(MatSteel.Ek, "0.000E+0")
         txtdens.Text = Format(MatSteel.dens, "#0")
+        ' Filled for every grade: under Mono closing the form validates the hidden box as well.
+        txtfyk.Text = MatSteel.Userfyk
     End Sub
     ''' <summary>
     ''' Builds a fresh bitmap sized to pic1 on every call and lets DrawMaterial paint the current
