@@ -35,7 +35,10 @@ Public Module TestSupport
                         messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)).Trim())
                         f.Close()
                     ElseIf answer IsNot Nothing Then
-                        answer(f)
+                        ' Answered from the message loop, so that the timer goes on closing the
+                        ' message boxes that the answer itself opens.
+                        Dim modal = f
+                        f.BeginInvoke(New MethodInvoker(Sub() answer(modal)))
                     Else
                         f.Close()
                     End If
