@@ -281,6 +281,8 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
             tb.Text = (Format(inp, "#0.0"))
             ' Only inp changes; the record is written back at the same index with its other fields
             ' as they were read.
+            ' A list of its own, so the list entries and defaults that share the old one keep theirs.
+            GlobalProfile.Prof.dimRecord = New List(Of GlobalVariables.sProfRecord)(GlobalProfile.Prof.dimRecord)
             Dim dimRec As GlobalVariables.sProfRecord = GlobalProfile.Prof.dimRecord.Item(index)
             dimRec.inp = inp
             GlobalProfile.Prof.dimRecord.Item(index) = dimRec
