@@ -13,6 +13,7 @@ Public Class DialogTests
     Public Sub New()
         StartOnce()
         GlobalStipla.StartStipla()
+        GlobalMain.Main.respProgram = GlobalStipla.enumProgram.Dnv
         SavedMat = GlobalMaterial.MatSteel
         SavedSection = GlobalMaterial.MatSection
         SavedSetup = GlobalSetupStipla.SetupStipla
