@@ -66,6 +66,19 @@ Public Class PlateTests
     End Sub
 
     <Fact>
+    Public Sub PrintMenuPreviewsTheCheckPage()
+        Dim w As New Stipla1.frmMain()
+        Dim pages = 0
+        GlobalWritePrint.A4 = New GlobalWritePrint.sA4()
+        AddHandler w.PrintDocument1.PrintPage, Sub() pages += 1
+        Dim messages = WithDialogs(Sub() w.mnuPrint.PerformClick())
+        Assert.Empty(messages)
+        Assert.Equal(1, pages)
+        ' the page went through the check's print layout
+        Assert.True(GlobalWritePrint.A4.Pic2Row > GlobalWritePrint.A4.Pic1Row)
+    End Sub
+
+    <Fact>
     Public Sub PrintedPageLaysOutHeadingPictureAndTableOneBelowTheOther()
         OpenCheck(GlobalStipla.enumProgram.Dnv)
         Using page As New Bitmap(850, 1100), g = Graphics.FromImage(page)
