@@ -38,6 +38,12 @@ Public NotInheritable Class StiplaStart
             ReadProfListSteel()
         Else
             StartProfListSteel()
+            ' Die Wulstflachstaehle der Tabelle erhalten ihre Querschnittswerte
+            For i As Integer = 0 To GlobalProfile.ProfListSteel.Count - 1
+                Dim prof As GlobalProfile.sProf = GlobalProfile.ProfListSteel(i)
+                Profile.mCalcProf160.CalcProf160(prof)
+                GlobalProfile.ProfListSteel(i) = prof
+            Next
         End If
         GlobalProfile.ProfPSstiff = GlobalProfile.ProfListSteel(0)
         GlobalProfile.ProfGstiff = GlobalProfile.ProfListSteel(0)
