@@ -88,7 +88,7 @@ Partial Class frmMain
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer1.Size = New System.Drawing.Size(1400, 876)
         Me.SplitContainer1.Panel2.Controls.Add(Me.SplitContainer2)
-        Me.SplitContainer1.SplitterDistance = 560
+        Me.SplitContainer1.SplitterDistance = 640
         '
         'SplitContainer2
         '

@@ -40,7 +40,13 @@ Public Class frmMain
         HostPane(InputPane, SplitContainer1.Panel1)
         HostPane(PicPane, SplitContainer2.Panel1)
         HostPane(TablePane, SplitContainer2.Panel2)
+        ' Die Eingabe hat vor dem Bildbereich gerechnet: das Bild einmal zeichnen
+        PicPane.Refresh()
         Me.Text = GlobalMain.Main.ProgName & " " & InputPane.Text & " - " & GlobalMain.Main.FileName
+    End Sub
+
+    Private Sub frmMain_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        PicPane.Refresh()
     End Sub
 
     Private Sub HostPane(ByVal pane As Form, ByVal host As Control)
