@@ -14,12 +14,6 @@ Public Class PanelGirderTests
         GlobalProfile.ProfGgird = GlobalProfile.ProfListSteel(GlobalProfile.ProfListSteel.Count - 1)
     End Sub
 
-    Private Function OpenCheck(program As Integer) As Form
-        Dim w As New Stipla1.frmMain()
-        w.ShowCheck(program)
-        Return CType(w.SplitContainer1.Panel1.Controls(0), Form)
-    End Function
-
     ''' <summary>Raises the Click handlers as a mouse click does (a check box toggles first).</summary>
     Private Shared Sub Press(c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
@@ -278,7 +272,7 @@ Public Class PanelGirderTests
         Press(g.DiagramButton)
         Dim diagram = Application.OpenForms.OfType(Of Stipla1.frmDnvPSZ)().Last()
         Pump(300)
-        Assert.True(Inked(CType(diagram.Pic2.Image, Bitmap)) > 0)
+        Assert.True(Inked(diagram.Pic2.Image) > 0)
         diagram.Close()
     End Sub
 
@@ -301,12 +295,12 @@ Public Class PanelGirderTests
             Assert.InRange(paints, 1, 10)
             Dim dnv = If(program = GlobalStipla.enumProgram.DnvPS, GlobalStipla.dnvPS, GlobalStipla.dnvG)
             Assert.NotEmpty(dnv.resDetail1)
-            Assert.True(Inked(CType(pic.pic1.Image, Bitmap)) > 0)
-            Assert.True(Inked(CType(table.PictureBox2.Image, Bitmap)) > 0)
-            Dim summary = Inked(CType(table.PictureBox1.Image, Bitmap))
+            Assert.True(Inked(pic.pic1.Image) > 0)
+            Assert.True(Inked(table.PictureBox2.Image) > 0)
+            Dim summary = Inked(table.PictureBox1.Image)
             Dim input = CType(w.SplitContainer1.Panel1.Controls(0), Form)
             Enter(CType(input.Controls.Find(If(program = GlobalStipla.enumProgram.DnvPS, "txt47", "Tau2Box"), True)(0), TextBox), "150")
-            Assert.NotEqual(summary, Inked(CType(table.PictureBox1.Image, Bitmap)))
+            Assert.NotEqual(summary, Inked(table.PictureBox1.Image))
             w.Close()
         Next
     End Sub
@@ -332,16 +326,5 @@ Public Class PanelGirderTests
         Assert.Equal("UF = ", GlobalStipla.ResG.RP_GiBuckSimpl1(0))
         Assert.Equal(" < 1.00 Eq 7.5", GlobalStipla.ResG.RP_GiBuckSimpl5(2))
     End Sub
-
-    ''' <summary>Number of pixels that are not white, on every second row and column.</summary>
-    Private Shared Function Inked(image As Bitmap) As Integer
-        Dim n = 0
-        For x = 0 To image.Width - 1 Step 2
-            For y = 0 To image.Height - 1 Step 2
-                If image.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then n += 1
-            Next
-        Next
-        Return n
-    End Function
 
 End Class

@@ -12,12 +12,6 @@ Public Class PlateTests
         GlobalMain.Main.respProgram = GlobalStipla.enumProgram.Dnv
     End Sub
 
-    Private Function OpenCheck(program As Integer) As Form
-        Dim w As New Stipla1.frmMain()
-        w.ShowCheck(program)
-        Return CType(w.SplitContainer1.Panel1.Controls(0), Form)
-    End Function
-
     <Fact>
     Public Sub PlateP1ComputesTheStressCheckOfTheEnteredStresses()
         Dim p1 = CType(OpenCheck(GlobalStipla.enumProgram.Dnv), Stipla1.frmDnvP1)
@@ -71,7 +65,19 @@ Public Class PlateTests
         Dim pages = 0
         GlobalWritePrint.A4 = New GlobalWritePrint.sA4()
         AddHandler w.PrintDocument1.PrintPage, Sub() pages += 1
-        Dim messages = WithDialogs(Sub() w.mnuPrint.PerformClick())
+        ' the preview is closed once it has made its page, or after three seconds
+        Dim waited = 0
+        Dim messages = WithDialogs(Sub() w.mnuPrint.PerformClick(),
+                                   Sub(preview)
+                                       Dim poll As New Timer With {.Interval = 100}
+                                       AddHandler poll.Tick, Sub()
+                                                                 waited += 1
+                                                                 If pages = 0 AndAlso waited < 30 Then Return
+                                                                 poll.Stop()
+                                                                 preview.Close()
+                                                             End Sub
+                                       poll.Start()
+                                   End Sub)
         Assert.Empty(messages)
         Assert.Equal(1, pages)
         ' the page went through the check's print layout
@@ -94,18 +100,9 @@ Public Class PlateTests
                 Assert.True(.Pic2Row + .Pic1H <= margins.Bottom)
             End With
             Dim pic1Row = CInt(GlobalWritePrint.A4.Pic1Row)
-            Assert.True(Inked(page, New Rectangle(margins.Left, 0, margins.Width, pic1Row)))
-            Assert.True(Inked(page, New Rectangle(margins.Left + 5, pic1Row + 5, margins.Width - 10, GlobalWritePrint.A4.Pic1H - 10)))
+            Assert.True(Inked(page, New Rectangle(margins.Left, 0, margins.Width, pic1Row)) > 0)
+            Assert.True(Inked(page, New Rectangle(margins.Left + 5, pic1Row + 5, margins.Width - 10, GlobalWritePrint.A4.Pic1H - 10)) > 0)
         End Using
     End Sub
-
-    Private Shared Function Inked(page As Bitmap, area As Rectangle) As Boolean
-        For x = area.Left To area.Right - 1 Step 2
-            For y = area.Top To area.Bottom - 1 Step 2
-                If page.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then Return True
-            Next
-        Next
-        Return False
-    End Function
 
 End Class

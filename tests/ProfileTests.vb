@@ -62,16 +62,6 @@ Public Class ProfileTests
         Return Form.lboxProfList.Items.Cast(Of String).ToArray()
     End Function
 
-    Private Shared Function Inked(page As Image, area As Rectangle) As Boolean
-        Dim bm = CType(page, Bitmap)
-        For x = area.Left To area.Right - 1 Step 2
-            For y = area.Top To area.Bottom - 1 Step 2
-                If bm.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then Return True
-            Next
-        Next
-        Return False
-    End Function
-
     <Fact>
     Public Sub EachTreePicksItsRolledSection()
         Pick(Form, Form.treeHprof, "HEA", "HEA 200")
@@ -132,7 +122,7 @@ Public Class ProfileTests
         Assert.Equal(Color.Green, cap(3).ForeColor)
         Dim pic = Form.Pic1.Image
         Assert.Equal(Form.Pic1.Size, pic.Size)
-        Assert.True(Inked(pic, New Rectangle(pic.Width \ 3, pic.Height \ 3, pic.Width \ 3, pic.Height \ 3)))
+        Assert.True(Inked(pic, New Rectangle(pic.Width \ 3, pic.Height \ 3, pic.Width \ 3, pic.Height \ 3)) > 0)
     End Sub
 
     <Fact>
@@ -212,8 +202,8 @@ Public Class ProfileTests
             Assert.False(e.HasMorePages)
             With GlobalWritePrint.A4
                 ' name and material on the left, the drawing in the right half beside them
-                Assert.True(Inked(page, New Rectangle(margins.Left, margins.Top, 300, CInt(.Pic1Row) - margins.Top)))
-                Assert.True(Inked(page, New Rectangle(CInt(.Pic1Col) + 5, CInt(.Pic1Row) + 5, .Pic1W - 10, .Pic1H - 10)))
+                Assert.True(Inked(page, New Rectangle(margins.Left, margins.Top, 300, CInt(.Pic1Row) - margins.Top)) > 0)
+                Assert.True(Inked(page, New Rectangle(CInt(.Pic1Col) + 5, CInt(.Pic1Row) + 5, .Pic1W - 10, .Pic1H - 10)) > 0)
                 Assert.True(.Pic1Col + .Pic1W <= margins.Right)
             End With
         End Using

@@ -64,4 +64,29 @@ Public Module TestSupport
         m.Invoke(box, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Opens a check in a new main window, as the Check menu does, and returns its input form.
+    ''' </summary>
+    Public Function OpenCheck(program As Integer) As Form
+        Dim w As New Stipla1.frmMain()
+        w.ShowCheck(program)
+        Return CType(w.SplitContainer1.Panel1.Controls(0), Form)
+    End Function
+
+    ''' <summary>
+    ''' Counts the pixels that are not white, every second one in each direction, in area (the whole
+    ''' image when none is given).
+    ''' </summary>
+    Public Function Inked(image As Image, Optional area As Rectangle? = Nothing) As Integer
+        Dim bm = CType(image, Bitmap)
+        Dim r = If(area, New Rectangle(Point.Empty, bm.Size))
+        Dim n = 0
+        For x = r.Left To r.Right - 1 Step 2
+            For y = r.Top To r.Bottom - 1 Step 2
+                If bm.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then n += 1
+            Next
+        Next
+        Return n
+    End Function
+
 End Module
