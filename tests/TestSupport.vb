@@ -13,7 +13,7 @@ Public Module TestSupport
     Public Sub StartOnce()
         If Started Then Return
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
-        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath(), "stipla-tests-" & Process.GetCurrentProcess().Id))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(Path.GetTempPath(), "plate-tests-" & Process.GetCurrentProcess().Id))
         Stipla1.StiplaStart.StartStipla1(GlobalStipla.enumProgram.Dnv)
         Started = True
     End Sub
