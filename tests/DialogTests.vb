@@ -72,6 +72,21 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub MaterialMenuCancelKeepsTheMaterialAndTheResults()
+        Dim w As New Stipla1.frmMain()
+        Dim before = GlobalStipla.dnvP1.resBuckling(1)
+        OpenFromMenu(w.mnuMaterial,
+                     Sub(f)
+                         Dim m = CType(f, Material.frmMaterial)
+                         Pick(m, "S275 / EN 10025-2")
+                         Enter(m.txtEk, "100000")
+                         m.btnCancel.PerformClick()
+                     End Sub)
+        Assert.Equal(SavedMat, GlobalMaterial.MatSteel)
+        Assert.Equal(before, GlobalStipla.dnvP1.resBuckling(1))
+    End Sub
+
+    <Fact>
     Public Sub MaterialTakesTheUserYieldStrength()
         Using m As New Material.frmMaterial()
             m.Show()

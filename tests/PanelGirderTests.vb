@@ -92,6 +92,18 @@ Public Class PanelGirderTests
     End Sub
 
     <Fact>
+    Public Sub PickedGradeShowsTheYieldStrengthTheResultUses()
+        For Each check In {(GlobalStipla.enumProgram.DnvP2, "FykBox"), (GlobalStipla.enumProgram.DnvPS, "txtfyk"), (GlobalStipla.enumProgram.DnvG, "txtfyk")}
+            Dim input = OpenCheck(check.Item1)
+            ' S460, picked with the mouse
+            Choose(CType(input.Controls.Find("cboMat", True)(0), ComboBox), 4)
+            Dim dnv = {GlobalStipla.dnvP2, GlobalStipla.dnvPS, GlobalStipla.dnvG}(check.Item1 - GlobalStipla.enumProgram.DnvP2)
+            Assert.Equal("S460 / EN 10025-4", dnv.Mat.NameStandard)
+            Assert.Equal(Format(dnv.Mat.fyk, "#0"), CType(input.Controls.Find(check.Item2, True)(0), TextBox).Text)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub PanelStiffenerComesFromTheListAndTheSectionDialog()
         Dim ps = CType(OpenCheck(GlobalStipla.enumProgram.DnvPS), Stipla1.frmDnvPS)
         Dim before = Results(GlobalStipla.enumProgram.DnvPS)

@@ -60,6 +60,24 @@ Public Class PlateTests
     End Sub
 
     <Fact>
+    Public Sub NewAndOpenGiveTheirValuesWhereverTheCursorWas()
+        Dim w As New Stipla1.frmMain()
+        w.Show()
+        Dim p1 = CType(w.SplitContainer1.Panel1.Controls(0), Stipla1.frmDnvP1)
+        Enter(p1.txt10, "3000")
+        Dim file = Path.Combine(Path.GetTempPath(), "p1-" & Guid.NewGuid().ToString("N") & ".stip")
+        GlobalFile.SaveFile(file)
+        ' the cursor stays in L while the model is replaced
+        p1.txt10.Focus()
+        w.mnuNew.PerformClick()
+        Assert.Equal(2400.0F, GlobalStipla.dnvP1.l)
+        CType(w.SplitContainer1.Panel1.Controls(0), Stipla1.frmDnvP1).txt10.Focus()
+        w.OpenProject(file)
+        Assert.Equal(3000.0F, GlobalStipla.dnvP1.l)
+        w.Close()
+    End Sub
+
+    <Fact>
     Public Sub PrintMenuPreviewsTheCheckPage()
         Dim w As New Stipla1.frmMain()
         Dim pages = 0

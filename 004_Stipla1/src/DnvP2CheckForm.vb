@@ -366,6 +366,8 @@ Public Class DnvP2CheckForm
         ' The selected Key indexes MatSteelData, and the matching entry replaces the model's
         ' material data before the fyk box is updated.
         GlobalStipla.dnvP2.Mat.MatData = GlobalMaterial.MatSteelData(cbomat.SelectedValue)
+        ' The calculation gives Mat.fyk of the new grade that the box shows
+        UpdateCalc()
 
         If GlobalStipla.dnvP2.Mat.MatData.NameStandard.Contains("User") Then
             FykBox.Enabled = True
@@ -377,7 +379,6 @@ Public Class DnvP2CheckForm
             FykBox.Text = Format(GlobalStipla.dnvP2.Mat.fyk, "#0")
 
         End If
-        UpdateCalc()
     End Sub
     Private Sub txtfyk_TextChanged(sender As Object, e As EventArgs) Handles FykBox.TextChanged
     End Sub

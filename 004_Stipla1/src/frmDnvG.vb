@@ -513,6 +513,8 @@ Public Class frmDnvG
 
         'Select correct material
         GlobalStipla.dnvG.Mat.MatData = GlobalMaterial.MatSteelData.Item(CStr(cboMat.SelectedValue))
+        ' The calculation gives Mat.fyk of the new grade that the box shows
+        UpdateCalc()
 
         If (GlobalStipla.dnvG.Mat.MatData.NameStandard.Contains("User")) Then
             ' Only fyk can be changed if user defined material
@@ -524,8 +526,6 @@ Public Class frmDnvG
             txtfyk.Text = Format(GlobalStipla.dnvG.Mat.fyk, "#0")
 
         End If
-
-        UpdateCalc()
 
     End Sub
     ''' <summary>

@@ -509,6 +509,8 @@ Public Class frmDnvPS
         ' Item throws if the key is missing. The key comes from the list bound to MatSteelData, so
         ' a user choice always matches unless the dictionary changed after binding.
         dnvPS.Mat.MatData = MatSteelData.Item(CStr(cboMat.SelectedValue))
+        ' The calculation gives Mat.fyk of the new grade that the box shows
+        UpdateCalc()
         If dnvPS.Mat.MatData.NameStandard.Contains("User") Then
             txtfyk.Enabled = True
             txtfyk.Text = CStr(MatSteel.Userfyk)
@@ -516,8 +518,6 @@ Public Class frmDnvPS
             txtfyk.Enabled = False
             txtfyk.Text = Format(dnvPS.Mat.fyk, "#0")
         End If
-
-        UpdateCalc()
     End Sub
 
     Private Sub cboProfile_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboProfile.SelectedIndexChanged

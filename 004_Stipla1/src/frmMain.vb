@@ -17,9 +17,7 @@ Public Class frmMain
     ''' </summary>
     Public Sub ShowCheck(ByVal program As Integer)
         GlobalMain.Main.respProgram = program
-        For Each pane As Form In {InputPane, PicPane, TablePane}
-            If pane IsNot Nothing Then pane.Dispose()
-        Next
+        DisposePanes()
         Select Case program
             Case GlobalStipla.enumProgram.Dnv
                 InputPane = New frmDnvP1()
@@ -45,6 +43,15 @@ Public Class frmMain
         Me.Text = GlobalMain.Main.ProgName & " " & InputPane.Text & " - " & GlobalMain.Main.FileName
     End Sub
 
+    ''' <summary>
+    ''' Closes the panes; the focused box's Validated handler writes its text into the model that is current now.
+    ''' </summary>
+    Private Sub DisposePanes()
+        For Each pane As Form In {InputPane, PicPane, TablePane}
+            If pane IsNot Nothing Then pane.Dispose()
+        Next
+    End Sub
+
     Private Sub frmMain_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         PicPane.Refresh()
     End Sub
@@ -62,6 +69,8 @@ Public Class frmMain
 
     Private Sub mnuNew_Click(sender As Object, e As EventArgs) Handles mnuNew.Click
         GlobalMain.Main.FileName = "NewFile"
+        ' Erst die alten Eingaben schliessen, dann das Modell ersetzen
+        DisposePanes()
         StartStipla()
         ShowCheck(GlobalMain.Main.respProgram)
     End Sub
@@ -74,8 +83,10 @@ Public Class frmMain
 
     Public Sub OpenProject(ByVal fileName As String)
         Dim fileError As Boolean
+        DisposePanes()
         GlobalFile.OpenFile(fileError, fileName)
-        If Not fileError Then ShowCheck(GlobalMain.Main.respProgram)
+        ' Auch bei einem Lesefehler: die Panes neu aufbauen
+        ShowCheck(GlobalMain.Main.respProgram)
     End Sub
 
     Private Sub mnuSave_Click(sender As Object, e As EventArgs) Handles mnuSave.Click
@@ -105,6 +116,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuMaterial_Click(sender As Object, e As EventArgs) Handles mnuMaterial.Click
+        GlobalMaterial.MatSteelBu = GlobalMaterial.MatSteel
         If New Material.frmMaterial().ShowDialog(Me) = DialogResult.OK Then
             Select Case GlobalMain.Main.respProgram
                 Case GlobalStipla.enumProgram.Dnv : GlobalStipla.dnvP1.Mat = GlobalMaterial.MatSteel
@@ -112,6 +124,8 @@ Public Class frmMain
                 Case GlobalStipla.enumProgram.DnvPS : GlobalStipla.dnvPS.Mat = GlobalMaterial.MatSteel
                 Case GlobalStipla.enumProgram.DnvG : GlobalStipla.dnvG.Mat = GlobalMaterial.MatSteel
             End Select
+        Else
+            GlobalMaterial.MatSteel = GlobalMaterial.MatSteelBu
         End If
         ShowCheck(GlobalMain.Main.respProgram)
     End Sub

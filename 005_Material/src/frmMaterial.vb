@@ -221,7 +221,7 @@ Public Class frmMaterial
 
     ''' <summary>
     ''' Reports Cancel to a ShowDialog caller. Changes already written into MatSteel by the
-    ''' Validated handlers are not undone here.
+    ''' Validated handlers are not undone here: the caller restores MatSteel from MatSteelBu.
     ''' </summary>
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
