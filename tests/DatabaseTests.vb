@@ -73,6 +73,33 @@ Public Class DatabaseTests
         Return Path.Combine(Path.GetTempPath(), "psdb-" & Guid.NewGuid().ToString("N") & ext)
     End Function
 
+    ''' <summary>
+    ''' Opens the window with the panel check's Open Database button and runs job in it from the
+    ''' message loop, then closes it. Returns the messages shown; what job threw is thrown here.
+    ''' </summary>
+    Private Shared Function FromPanelCheck(job As Action(Of Stipla1.DnvPsdbInputForm)) As List(Of String)
+        Dim ps = CType(OpenCheck(GlobalStipla.enumProgram.DnvPS), Stipla1.frmDnvPS)
+        ps.TopLevelControl.Show()
+        Dim failure As Exception = Nothing
+        Dim messages = WithDialogs(Sub() Click(ps.btnDatabase),
+                                   Sub(f)
+                                       Dim db = TryCast(f, Stipla1.DnvPsdbInputForm)
+                                       If db Is Nothing Then Return
+                                       Try
+                                           job(db)
+                                       Catch ex As Exception
+                                           failure = ex
+                                       End Try
+                                       db.Close()
+                                   End Sub)
+        If failure IsNot Nothing Then Throw New Exception("In the database window", failure)
+        Return messages
+    End Function
+
+    Private Shared Function Sections() As String()
+        Return GlobalStipla.dnvPSDBList.Select(Function(p) p.profPSDB.Name).ToArray()
+    End Function
+
     <Fact>
     Public Sub EachPanelOfTheListGetsTheResultsOfThePanelCheck()
         Dim db = OpenDatabase()
@@ -174,6 +201,23 @@ Public Class DatabaseTests
             Assert.Equal(item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text), row.Take(item.SubItems.Count))
         Next
         Assert.Equal({"1", "2"}, rows.SkipWhile(Function(r) r(0) <> " Id").Skip(1).Select(Function(r) r(0)))
+    End Sub
+
+    <Fact>
+    Public Sub PassingThroughTheCellsKeepsEachRowsSectionAndAPickChangesItsRowAlone()
+        Dim passed As String() = Nothing
+        FromPanelCheck(Sub(db)
+                           Dim g = db.dgvInput
+                           AddPanel(db, "2000", "10", "0.3", "BF 200x12")
+                           AddPanel(db, "2500", "11", "0.1", "BF 240x10")
+                           For Each cell In g.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell))
+                               g.CurrentCell = cell
+                           Next
+                           passed = Sections()
+                           EnterCell(g, 0, 1, "BF 200x12")
+                       End Sub)
+        Assert.Equal({"BF 200x9", "BF 200x12", "BF 240x10"}, passed)
+        Assert.Equal({"BF 200x12", "BF 200x12", "BF 240x10"}, Sections())
     End Sub
 
     <Fact>

@@ -546,6 +546,15 @@ Partial Public Class DnvPsdbInputForm
 	End Sub
 
 	''' <summary>
+	''' Shows the cell's own profile in the combo as its edit starts. Under Mono the combo, bound to
+	''' the column's BindingSource, shows the profile picked last in any row, and leaving the cell
+	''' would store that one in this row.
+	''' </summary>
+	Private Sub dgvInput_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvInput.EditingControlShowing
+		If TypeOf e.Control Is ComboBox Then CType(e.Control, ComboBox).SelectedItem = dgvInput.CurrentCell.Value
+	End Sub
+
+	''' <summary>
 	''' Appends the current row's entry to the end of the list, not after the current row. The grid
 	''' is then rebuilt, and the new row has the same values as the row it was taken from.
 	''' </summary>
