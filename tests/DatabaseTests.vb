@@ -221,6 +221,29 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub OpenAndTheRecentFileShowTheIdsTheFileHolds()
+        Dim file = TempFile(".dnvpsdb")
+        Dim opened As String() = Nothing
+        FromPanelCheck(Sub(db)
+                           Dim g = db.dgvInput
+                           Click(db.btnAdd)
+                           EnterCell(g, 0, 0, "P1")
+                           EnterCell(g, 1, 0, "P2")
+                           WithDialogs(Sub() db.SaveAsToolStripMenuItem.PerformClick(), PickFile(file))
+                           ' Deleting the first row leaves P2 in the edit box of the first row
+                           g.CurrentCell = g.Rows(0).Cells(0)
+                           Click(db.btnDelete)
+                           WithDialogs(Sub() db.OpenToolStripMenuItem.PerformClick(), PickFile(file))
+                           opened = g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray()
+                           g.CurrentCell = g.Rows(0).Cells(0)
+                           Click(db.btnDelete)
+                           db.mnuRec1.PerformClick()
+                       End Sub)
+        Assert.Equal({"P1", "P2"}, opened)
+        Assert.Equal({"P1", "P2"}, GlobalStipla.dnvPSDBList.Select(Function(p) p.id))
+    End Sub
+
+    <Fact>
     Public Sub BackToDnvpsHandsTheSelectedPanelToThePanelCheck()
         GlobalMain.Main.respProgram = GlobalStipla.enumProgram.DnvPS
         Dim w As New Stipla1.frmMain()

@@ -100,7 +100,9 @@ Partial Public Class DnvPsdbInputForm
             .EnableHeadersVisualStyles = False
             .ColumnHeadersDefaultCellStyle.BackColor = Color.LightGreen
             ' Clearing first means a repeated call rebuilds the columns instead of appending a
-            ' second set. The rows go first, as Mono fails to clear the columns under them.
+            ' second set. The rows go first, as Mono fails to clear the columns under them. An edit
+            ' still open is dropped, so that its text does not land in the list just opened.
+            .CancelEdit()
             .Rows.Clear()
             .Columns.Clear()
 
@@ -204,6 +206,8 @@ Partial Public Class DnvPsdbInputForm
     ''' dnvPSDB.item are addressed directly below.
     ''' </summary>
     Private Sub FillDataGridView()
+        ' As in WriteDataGridView: the text of an edit still open belongs to the rows replaced.
+        dgvInput.CancelEdit()
         dgvInput.Rows.Clear()
         Dim InpStipls As GlobalStipla.sStipla
 
