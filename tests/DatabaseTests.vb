@@ -244,6 +244,22 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub SaveOnANewListAsksForSaveAsAndAfterItRewritesTheFile()
+        ' As the program starts: no list saved or opened yet
+        GlobalMain.Main.respProgram = GlobalStipla.enumProgram.DnvPS
+        GlobalMain.StartProgram()
+        Dim file = TempFile(".dnvpsdb")
+        Dim messages = FromPanelCheck(Sub(db)
+                                          db.SaveToolStripMenuItem.PerformClick()
+                                          WithDialogs(Sub() db.SaveAsToolStripMenuItem.PerformClick(), PickFile(file))
+                                          IO.File.Delete(file)
+                                          db.SaveToolStripMenuItem.PerformClick()
+                                      End Sub)
+        Assert.Equal({"Use Save as for new file"}, messages)
+        Assert.True(IO.File.Exists(file))
+    End Sub
+
+    <Fact>
     Public Sub BackToDnvpsHandsTheSelectedPanelToThePanelCheck()
         GlobalMain.Main.respProgram = GlobalStipla.enumProgram.DnvPS
         Dim w As New Stipla1.frmMain()

@@ -156,7 +156,7 @@ Public Module GlobalMain
                 Main.ProgNameDatabaseDNVPS = "DNVPS-Database"
                 Main.ProgVersion = "3.0"
                 Main.FileNameDNVPSDB = "NewFile"
-                Main.FileNamePathDNVPSDB = "c:\" & Main.FileName
+                Main.FileNamePathDNVPSDB = Nothing   ' no file yet: Save asks for Save as
                 Main.FileExtensionDNVPSDB1 = "dnvpsdb"
                 Main.FileExtensionDNVPSDB2 = "Database files (*.dnvpsdb)|*.dnvpsdb"
                 Main.LicenseFile = "StiplaLicense"
