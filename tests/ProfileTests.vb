@@ -62,6 +62,15 @@ Public Class ProfileTests
         Return Form.lboxProfList.Items.Cast(Of String).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Opens the section window with the panel check's section button, as the user does, drives it
+    ''' from its message loop and returns the messages shown meanwhile.
+    ''' </summary>
+    Private Shared Function FromPanelCheck(drive As Action(Of Profile.frmProfile)) As List(Of String)
+        Dim ps = CType(OpenCheck(GlobalStipla.enumProgram.DnvPS), Stipla1.frmDnvPS)
+        Return WithDialogs(Sub() Raise(ps.btnSection, "OnClick"), Sub(f) drive(CType(f, Profile.frmProfile)))
+    End Function
+
     <Fact>
     Public Sub EachTreePicksItsRolledSection()
         Pick(Form, Form.treeHprof, "HEA", "HEA 200")
@@ -224,6 +233,64 @@ Public Class ProfileTests
         Assert.Equal("LG 350x120x11.5x18/0", GlobalProfile.ProfListSteel(0).Name)
         Assert.Equal("LG 350x120x11.5x18/0", GlobalProfile.ProfPSstiff.Name)
         Assert.Equal(GlobalProfile.ProfPSstiff.NameMatStandard, ps.cboProfile.SelectedItem)
+    End Sub
+
+    <Fact>
+    Public Sub WindowIsPaintedWholeAndOnce()
+        Dim draws = 0, pictures = 0, seen = -1, later = -1
+        FromPanelCheck(Sub(p)
+                           For Each lvw In {p.lvwProfCap, p.lvwProfProp, p.lvwProf100Dim}
+                               AddHandler lvw.DrawItem, Sub() draws += 1
+                           Next
+                           AddHandler p.Pic1.Paint, Sub() pictures += 1
+                           Dim t As New Timer With {.Interval = 300}
+                           AddHandler t.Tick, Sub()
+                                                  If seen < 0 Then seen = draws : Return
+                                                  later = draws : t.Stop() : p.Close()
+                                              End Sub
+                           t.Start()
+                       End Sub)
+        Assert.True(pictures > 0)
+        Assert.Equal(seen, later)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingAsksNothingOfUntouchedBoxes()
+        Dim messages = FromPanelCheck(Sub(p)
+                                          p.tabProf.SelectedIndex = 1
+                                          p.btnCancel.PerformClick()
+                                      End Sub)
+        Assert.Empty(messages)
+    End Sub
+
+    <Fact>
+    Public Sub EveryListButtonIsClearAtTheOpeningSize()
+        Dim covered As New List(Of String)
+        FromPanelCheck(Sub(p)
+                           Dim panel = p.SplitContainer6.Panel2
+                           For Each b In panel.Controls.OfType(Of Button)()
+                               If Not panel.ClientRectangle.Contains(b.Bounds) OrElse
+                                  panel.Controls.Cast(Of Control).Any(Function(c) c IsNot b AndAlso c.Bounds.IntersectsWith(b.Bounds)) Then covered.Add(b.Name)
+                           Next
+                           p.Close()
+                       End Sub)
+        Assert.Empty(covered)
+    End Sub
+
+    <Fact>
+    Public Sub ClickBelowTheListEntriesChangesNothing()
+        Dim shown = GlobalProfile.Prof.Name
+        ClickList(-1)
+        Assert.Equal(shown, GlobalProfile.Prof.Name)
+    End Sub
+
+    <Fact>
+    Public Sub BulbFlatKeepsItsYieldStrengthWhenRecomputed()
+        Pick(Form, Form.treeBFProf, "BulbFlat", "BF 200x12")
+        Assert.Equal("355", Form.txtfyk.Text)
+        ' + Profile computes the section again (the default list holds it already)
+        WithDialogs(Sub() Form.btnAdd.PerformClick())
+        Assert.Equal("355", Form.txtfyk.Text)
     End Sub
 
     <Fact>

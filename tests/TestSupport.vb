@@ -60,6 +60,7 @@ Public Module TestSupport
     Public Sub Enter(box As TextBox, text As String)
         box.Focus()
         box.Text = text
+        box.Modified = True
         Dim m = GetType(Control).GetMethod("OnValidated", BindingFlags.NonPublic Or BindingFlags.Instance)
         m.Invoke(box, {EventArgs.Empty})
     End Sub

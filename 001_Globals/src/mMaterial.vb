@@ -13,10 +13,11 @@ Namespace Global.Material
         End Function
 
         ''' <summary>
-        ''' Gives the section the material mat, with the yield strength for its thickest part.
+        ''' Gives the section the material mat, with the yield strength for its thickest plate. A bulb
+        ''' flat's plate is its web: its tf holds the flange of the equivalent angle once calculated.
         ''' </summary>
         Public Function CalcMaterialProf(prof As Globals.GlobalProfile.sProf, mat As Globals.GlobalMaterial.sMat) As Globals.GlobalProfile.sProf
-            Dim tmax As Single = {prof.t, prof.tf, prof.tf1, prof.tf2, prof.tw}.Max()
+            Dim tmax As Single = If(prof.Id = 165, prof.tw, {prof.t, prof.tf, prof.tf1, prof.tf2, prof.tw}.Max())
             prof.Mat = CalcMat(mat, tmax)
             prof.fyk = prof.Mat.fyk
             prof.fuk = BandOf(prof.Mat, tmax).fuk

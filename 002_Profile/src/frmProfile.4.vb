@@ -240,6 +240,8 @@ Partial Public Class frmProfile
 Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, txt205.Validated, txt206.Validated
 
         Dim tb As TextBox = CType(sender, TextBox)
+        ' Mono validates every box when the form closes, hidden and untouched ones too.
+        If Not tb.Visible OrElse Not tb.Modified Then Exit Sub
         Dim inp As Single
         Dim index As Integer = CInt(CType(sender, TextBox).Tag)
         Try
@@ -683,7 +685,7 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
         ' Draw the default background
         e.DrawDefault = True
 
-        If e.ItemIndex Mod 2 = 1 Then
+        If e.ItemIndex Mod 2 = 1 AndAlso e.Item.BackColor <> Color.Gainsboro Then
             e.Item.BackColor = Color.Gainsboro
             e.Item.UseItemStyleForSubItems = True
         End If
@@ -722,7 +724,7 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
         e.DrawDefault = True
         ' Draw the default background
 
-        If e.ItemIndex Mod 2 = 1 Then
+        If e.ItemIndex Mod 2 = 1 AndAlso e.Item.BackColor <> Color.Gainsboro Then
             e.Item.BackColor = Color.Gainsboro
             e.Item.UseItemStyleForSubItems = True
         End If

@@ -165,7 +165,7 @@ End Sub
     ''' same order as that list.
     ''' </summary>
     Private Sub lboxProfList_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lboxProfList.Click
-        If Initializing Then Exit Sub
+        If Initializing OrElse lboxProfList.SelectedIndex = -1 Then Exit Sub
 
         GlobalProfile.Prof = GlobalProfile.ProfListSteel(lboxProfList.SelectedIndex)
         ' The combo is moved to the section's standard material, and material data is then read
@@ -198,7 +198,7 @@ End Sub
     ''' </summary>
     Private Sub lvwProf100Dim_DrawItem(sender As Object, e As DrawListViewItemEventArgs) Handles lvwProf100Dim.DrawItem
         e.DrawDefault = True
-        If e.ItemIndex Mod 2 = 1 Then
+        If e.ItemIndex Mod 2 = 1 AndAlso e.Item.BackColor <> Color.Gainsboro Then
             e.Item.BackColor = Color.Gainsboro
             e.Item.UseItemStyleForSubItems = True
         End If
