@@ -221,6 +221,25 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub ProfilePickedAndSavedAtOnceComesBackAsPicked()
+        Dim file = TempFile(".dnvpsdb")
+        Dim opened As String = Nothing
+        FromPanelCheck(Sub(db)
+                           Dim g = db.dgvInput
+                           g.CurrentCell = g.Rows(0).Cells(1)
+                           ' The user's pick in the drop-down list, the cell not left
+                           Dim combo = CType(g.EditingControl, ComboBox)
+                           combo.SelectedItem = "BF 200x12"
+                           combo.GetType().GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(combo, {EventArgs.Empty})
+                           WithDialogs(Sub() db.SaveAsToolStripMenuItem.PerformClick(), PickFile(file))
+                           WithDialogs(Sub() db.OpenToolStripMenuItem.PerformClick(), PickFile(file))
+                           opened = CStr(g.Rows(0).Cells(1).Value)
+                       End Sub)
+        Assert.Equal("BF 200x12", opened)
+        Assert.Equal({"BF 200x12"}, Sections())
+    End Sub
+
+    <Fact>
     Public Sub OpenAndTheRecentFileShowTheIdsTheFileHolds()
         Dim file = TempFile(".dnvpsdb")
         Dim opened As String() = Nothing

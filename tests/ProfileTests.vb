@@ -111,6 +111,8 @@ Public Class ProfileTests
         Assert.Equal(400.0F, GlobalProfile.Prof.hmax)
         ' h must be at least 1 mm; only the L girder's flange offset a may be 0
         Assert.Empty(WithDialogs(Sub() Enter(Form.txt205, "0")))
+        Enter(Form.txt205, "10")
+        Assert.Equal("LG 400x120x11.5x18/10", GlobalProfile.Prof.Name)
         Assert.Equal({"input >= 1 mm"}, WithDialogs(Sub() Enter(Form.txt201, "0")))
         Assert.Equal({"You Must Enter a numeric number"}, WithDialogs(Sub() Enter(Form.txt201, "abc")))
         Assert.Equal(400.0F, GlobalProfile.Prof.dimRecord(0).inp)
@@ -291,6 +293,21 @@ Public Class ProfileTests
         ' + Profile computes the section again (the default list holds it already)
         WithDialogs(Sub() Form.btnAdd.PerformClick())
         Assert.Equal("355", Form.txtfyk.Text)
+    End Sub
+
+    <Fact>
+    Public Sub EditedWeldedSectionTakesTheYieldStrengthOfItsNewThickness()
+        Dim shown As New List(Of String)
+        FromPanelCheck(Sub(p)
+                           PickWelded(p, "LG")
+                           For Each tf In {"14", "18"}
+                               Enter(p.txt204, tf)
+                               shown.Add(p.txtfyk.Text & " " & p.lvwProfCap.Items(1).SubItems(1).Text & " " & GlobalProfile.Prof.epsilon.ToString("0.000"))
+                           Next
+                           p.Close()
+                       End Sub)
+        ' S355: 355 MPa up to 16 mm, 345 MPa above; epsilon = sqrt(235 / fyk)
+        Assert.Equal({"355 355 MPa 0.814", "345 345 MPa 0.825"}, shown)
     End Sub
 
     <Fact>

@@ -13,11 +13,14 @@ Partial Public Class frmProfile
     End Sub
 
     ''' <summary>
-    ''' Brings prof up to date in place: material first, then by Id the convert, calculation and
-    ''' record routines, then the dimension, property and capacity lists, the drawing and the yield
-    ''' box.
+    ''' Brings prof up to date in place: typed dimensions and material first, then by Id the
+    ''' calculation and record routines, then the dimension, property and capacity lists, the
+    ''' drawing and the yield box.
     ''' </summary>
     Sub UpdateProf(ByRef prof As GlobalProfile.sProf)
+        ' Welded sections and the flat bar take their typed dimensions first, so that the
+        ' thickness band, and with it fyk, comes from the dimensions just entered.
+        If prof.Id > 200 Then ConvertProf200(prof)
         prof = Material.mMaterial.CalcMaterialProf(prof, GlobalMaterial.MatSection)
 
         Select Case prof.Id
@@ -36,27 +39,21 @@ Partial Public Class frmProfile
                 CalcProf160(prof)
                 PrepareWriteProf160(prof)
             Case 201, 202
-                ConvertProf200(prof)
                 CalcProf202(prof)
                 PrepareWriteProf202(prof)
             Case 210
-                ConvertProf200(prof)
                 CalcProf210(prof)
                 PrepareWriteProf202(prof)
             Case 220, 221
-                ConvertProf200(prof)
                 CalcProf220(prof)
                 PrepareWriteProf202(prof)
             Case 230
-                ConvertProf200(prof)
                 CalcProf230(prof)
                 PrepareWriteProf230(prof)
             Case 232
-                ConvertProf200(prof)
                 CalcProf232(prof)
                 PrepareWriteProf230(prof)
             Case 301
-                ConvertProf200(prof)
                 CalcProf300(prof)
                 PrepareWriteProf300(prof)
         End Select

@@ -88,7 +88,7 @@ Public Module mCalcProf200
                 ' clearing any value they held from an earlier profile on the same record.
                 prof.b1 = 0.0
                 prof.tf1 = 0.0
-                prof.Name = "LG " & prof.h & "x" & prof.b & "x" & prof.tw & "x" & prof.tf & "/" & Prof230.a
+                prof.Name = "LG " & prof.h & "x" & prof.b & "x" & prof.tw & "x" & prof.tf & "/" & prof.a
 
             Case GlobalProfile200.Pid.Prof232
                 prof.h = prof.dimRecord(0).inp

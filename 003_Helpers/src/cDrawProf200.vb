@@ -135,10 +135,10 @@ Partial Public Class cDrawProf200
                     DrawDim(SCF * (-this.tw / 2 - this.a) - ext15, SCF * (this.h - this.tf), SCF * this.tf, "VD", "tf", Font)
                     If this.a <> 0 Then DrawDim(SCF * (-this.tw / 2 - this.a), SCF * (this.h - this.tf) - ext20, SCF * this.a, "H", "a", Font)
                 Else
-                    DrawDim(SCF * (-this.tw / 2 - this.a), SCF * this.h + Ext20, SCF * this.b, "H", Format(this.b2, "#0"), Font)
-                    DrawDim(SCF * this.b2 + ext20, 0, SCF * this.h, "V", Format(this.h, "#0"), Font)
+                    DrawDim(SCF * (-this.tw / 2 - this.a), SCF * this.h + Ext20, SCF * this.b, "H", Format(this.b, "#0"), Font)
+                    DrawDim(SCF * this.b + ext20, 0, SCF * this.h, "V", Format(this.h, "#0"), Font)
                     DrawDim(-SCF * this.tw / 2, SCF * this.h / 4, SCF * this.tw, "HR", Format(this.tw, "#0.0"), Font)
-                    DrawDim(SCF * (-this.tw / 2 - this.a) - ext15, SCF * (this.h - this.tf), SCF * this.tf, "VD", Format(this.tf2, "#0.0"), Font)
+                    DrawDim(SCF * (-this.tw / 2 - this.a) - ext15, SCF * (this.h - this.tf), SCF * this.tf, "VD", Format(this.tf, "#0.0"), Font)
                     If this.a <> 0 Then DrawDim(SCF * (-this.tw / 2 - this.a), SCF * (this.h - this.tf) - ext20, SCF * this.a, "H", Format(this.a, "#0"), Font)
                 End If
                 ' cy is measured from the web face at -tw/2, so the centre of gravity sits at cy -

@@ -548,10 +548,20 @@ Partial Public Class DnvPsdbInputForm
 	''' <summary>
 	''' Shows the cell's own profile in the combo as its edit starts. Under Mono the combo, bound to
 	''' the column's BindingSource, shows the profile picked last in any row, and leaving the cell
-	''' would store that one in this row.
+	''' would store that one in this row. Mono never marks the cell dirty, so a pick in the combo is
+	''' committed by ProfilePicked, as CurrentCellDirtyStateChanged does elsewhere.
 	''' </summary>
 	Private Sub dgvInput_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvInput.EditingControlShowing
-		If TypeOf e.Control Is ComboBox Then CType(e.Control, ComboBox).SelectedItem = dgvInput.CurrentCell.Value
+		If TypeOf e.Control Is ComboBox Then
+			Dim combo = CType(e.Control, ComboBox)
+			combo.SelectedItem = dgvInput.CurrentCell.Value
+			RemoveHandler combo.SelectionChangeCommitted, AddressOf ProfilePicked
+			AddHandler combo.SelectionChangeCommitted, AddressOf ProfilePicked
+		End If
+	End Sub
+
+	Private Sub ProfilePicked(ByVal sender As Object, ByVal e As System.EventArgs)
+		dgvInput.CommitEdit(DataGridViewDataErrorContexts.Commit)
 	End Sub
 
 	''' <summary>
