@@ -44,7 +44,8 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Closes the panes; the focused box's Validated handler writes its text into the model that is current now.
+    ''' Closes the panes; the focused box's Validated handler writes its text into the model that is
+    ''' current now.
     ''' </summary>
     Private Sub DisposePanes()
         For Each pane As Form In {InputPane, PicPane, TablePane}
