@@ -12,37 +12,37 @@ Public Module GlobalFile
 
         Dim binary1 As BinaryFormatter = New BinaryFormatter()
 
-        Dim stream1 As New FileStream(Filename, FileMode.OpenOrCreate)
+        Using stream1 As New FileStream(Filename, FileMode.OpenOrCreate)
 
-        binary1.Serialize(stream1, Main)
-        binary1.Serialize(stream1, SetupStipla)
-        binary1.Serialize(stream1, MatSteel)
+            binary1.Serialize(stream1, Main)
+            binary1.Serialize(stream1, SetupStipla)
+            binary1.Serialize(stream1, MatSteel)
 
-        binary1.Serialize(stream1, dnvP1)
-        binary1.Serialize(stream1, dnvP2)
-        binary1.Serialize(stream1, dnvPS)
-        binary1.Serialize(stream1, dnvG)
+            binary1.Serialize(stream1, dnvP1)
+            binary1.Serialize(stream1, dnvP2)
+            binary1.Serialize(stream1, dnvPS)
+            binary1.Serialize(stream1, dnvG)
 
-        binary1.Serialize(stream1, ProfPSstiff)
-        binary1.Serialize(stream1, ProfGstiff)
-        binary1.Serialize(stream1, ProfGgird)
-        binary1.Serialize(stream1, ProfListSteel)
-        stream1.Close()
+            binary1.Serialize(stream1, ProfPSstiff)
+            binary1.Serialize(stream1, ProfGstiff)
+            binary1.Serialize(stream1, ProfGgird)
+            binary1.Serialize(stream1, ProfListSteel)
+        End Using
 
     End Sub
     Public Sub SaveFileDNVPSDB(Filename As String)
 
         Dim binary1 As BinaryFormatter = New BinaryFormatter()
-        Dim stream1 As New FileStream(Filename, FileMode.OpenOrCreate)
+        Using stream1 As New FileStream(Filename, FileMode.OpenOrCreate)
 
-        binary1.Serialize(stream1, Main)
-        binary1.Serialize(stream1, SetupStipla)
-        binary1.Serialize(stream1, MatSteel)
+            binary1.Serialize(stream1, Main)
+            binary1.Serialize(stream1, SetupStipla)
+            binary1.Serialize(stream1, MatSteel)
 
-        binary1.Serialize(stream1, dnvPSDB)
-        binary1.Serialize(stream1, dnvPSDBList)
-        binary1.Serialize(stream1, ProfListSteel)
-        stream1.Close()
+            binary1.Serialize(stream1, dnvPSDB)
+            binary1.Serialize(stream1, dnvPSDBList)
+            binary1.Serialize(stream1, ProfListSteel)
+        End Using
 
     End Sub
     Public Sub OpenFileDNVPSDB(ByRef fileError As Boolean, Filename As String)
@@ -50,19 +50,19 @@ Public Module GlobalFile
         Try
 
             Dim binary1 As BinaryFormatter = New BinaryFormatter()
-            Dim stream1 As New FileStream(Filename, FileMode.Open)
+            Using stream1 As New FileStream(Filename, FileMode.Open)
 
-            Main = CType(binary1.Deserialize(stream1), sMain)
-            SetupStipla = CType(binary1.Deserialize(stream1), GlobalSetupStipla.sSetupStipla)
-            MatSteel = CType(binary1.Deserialize(stream1), sMat)
+                Main = CType(binary1.Deserialize(stream1), sMain)
+                SetupStipla = CType(binary1.Deserialize(stream1), GlobalSetupStipla.sSetupStipla)
+                MatSteel = CType(binary1.Deserialize(stream1), sMat)
 
-            dnvPSDB = CType(binary1.Deserialize(stream1), sStipla)
+                dnvPSDB = CType(binary1.Deserialize(stream1), sStipla)
 
-            dnvPSDBList = CType(binary1.Deserialize(stream1), List(Of sStipla))
+                dnvPSDBList = CType(binary1.Deserialize(stream1), List(Of sStipla))
 
-            ProfListSteel = CType(binary1.Deserialize(stream1), List(Of sProf))
+                ProfListSteel = CType(binary1.Deserialize(stream1), List(Of sProf))
 
-            stream1.Close()
+            End Using
 
             Main.FileNameDNVPSDB = Filename
 
@@ -94,26 +94,26 @@ Public Module GlobalFile
 
     Public Sub OpenFile(ByRef fileError As Boolean, Filename As String)
         Dim binary1 As BinaryFormatter = New BinaryFormatter()
-        Dim stream1 As New FileStream(Filename, FileMode.Open)
 
         Try
+            Using stream1 As New FileStream(Filename, FileMode.Open)
 
-            Main = CType(binary1.Deserialize(stream1), sMain)
-            SetupStipla = CType(binary1.Deserialize(stream1), GlobalSetupStipla.sSetupStipla)
+                Main = CType(binary1.Deserialize(stream1), sMain)
+                SetupStipla = CType(binary1.Deserialize(stream1), GlobalSetupStipla.sSetupStipla)
 
-            MatSteel = CType(binary1.Deserialize(stream1), GlobalMaterial.sMat)
-            dnvP1 = CType(binary1.Deserialize(stream1), sStipla)
-            dnvP2 = CType(binary1.Deserialize(stream1), sStipla)
-            dnvPS = CType(binary1.Deserialize(stream1), sStipla)
-            dnvG = CType(binary1.Deserialize(stream1), sStipla)
+                MatSteel = CType(binary1.Deserialize(stream1), GlobalMaterial.sMat)
+                dnvP1 = CType(binary1.Deserialize(stream1), sStipla)
+                dnvP2 = CType(binary1.Deserialize(stream1), sStipla)
+                dnvPS = CType(binary1.Deserialize(stream1), sStipla)
+                dnvG = CType(binary1.Deserialize(stream1), sStipla)
 
-            ProfPSstiff = CType(binary1.Deserialize(stream1), sProf)
-            ProfGstiff = CType(binary1.Deserialize(stream1), sProf)
-            ProfGgird = CType(binary1.Deserialize(stream1), sProf)
+                ProfPSstiff = CType(binary1.Deserialize(stream1), sProf)
+                ProfGstiff = CType(binary1.Deserialize(stream1), sProf)
+                ProfGgird = CType(binary1.Deserialize(stream1), sProf)
 
-            ProfListSteel = CType(binary1.Deserialize(stream1), List(Of sProf))
+                ProfListSteel = CType(binary1.Deserialize(stream1), List(Of sProf))
 
-            stream1.Close()
+            End Using
             Main.FileName = Filename
             fileError = False
 
