@@ -109,12 +109,11 @@ Public Module GlobalMaterial
     Public Sub SaveMaterialSteel()
         Dim Filename As String = Main.ProgramDatafolder & "MaterialSteel.dat"
         Try
-            Dim stream1 As New FileStream(Filename, FileMode.OpenOrCreate)
-            Dim binary1 As BinaryFormatter = New BinaryFormatter()
+            Using stream1 As New FileStream(Filename, FileMode.OpenOrCreate)
+                Dim binary1 As BinaryFormatter = New BinaryFormatter()
 
-            binary1.Serialize(stream1, MatSteel)
-
-            stream1.Close()
+                binary1.Serialize(stream1, MatSteel)
+            End Using
         Catch ex As Exception
             MessageBox.Show(" Error in " & Filename & " ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
         End Try
@@ -125,12 +124,11 @@ Public Module GlobalMaterial
         Dim Filename As String
         Try
             Filename = Main.ProgramDatafolder & "MaterialSteel.dat"
-            Dim stream1 As New FileStream(Filename, FileMode.Open)
-            Dim binary1 As BinaryFormatter = New BinaryFormatter()
+            Using stream1 As New FileStream(Filename, FileMode.Open)
+                Dim binary1 As BinaryFormatter = New BinaryFormatter()
 
-            MatSteel = CType(binary1.Deserialize(stream1), sMat)
-
-            stream1.Close()
+                MatSteel = CType(binary1.Deserialize(stream1), sMat)
+            End Using
         Catch ex As Exception
             MessageBox.Show(" Error in " & Filename & " ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
         End Try
