@@ -676,9 +676,9 @@ Public Module GlobalProfile
         dataFile = Main.ProgramDatafolder + "ProfListSteel.dat"
         Dim binaryFmt As New BinaryFormatter
         Try
-            Dim inFile As New FileStream(dataFile, FileMode.Open)
-            ProfListSteel = CType(binaryFmt.Deserialize(inFile), List(Of sProf))
-            inFile.Close()
+            Using inFile As New FileStream(dataFile, FileMode.Open)
+                ProfListSteel = CType(binaryFmt.Deserialize(inFile), List(Of sProf))
+            End Using
         Catch exp As Exception
             MessageBox.Show(" Error in " & dataFile & " ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
         End Try
@@ -693,10 +693,10 @@ Public Module GlobalProfile
         Dim datafile As String
         datafile = Main.ProgramDatafolder + "ProfListSteel.dat"
         Try
-            Dim outFile As New FileStream(datafile, FileMode.OpenOrCreate)
-            Dim binaryFmt As New BinaryFormatter
-            binaryFmt.Serialize(outFile, ProfListSteel)
-            outFile.Close()
+            Using outFile As New FileStream(datafile, FileMode.OpenOrCreate)
+                Dim binaryFmt As New BinaryFormatter
+                binaryFmt.Serialize(outFile, ProfListSteel)
+            End Using
         Catch exp As Exception
             MessageBox.Show(" Error in " & datafile & " ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
         End Try
@@ -1458,12 +1458,12 @@ Public Module GlobalProfile
                 Prof1.Ay = 2 * (Bsa - 2 * sa) * sa
                 Prof1.Az = 2 * (Hsa - 2 * sa) * sa
                 Prof1.Iy = Iy * 10000 'Iy in mm4
-                Prof1.Wely1 = Wely ' resistance modulus
-                Prof1.Wply = Wply
+                Prof1.Wely1 = Wely * 1000 ' resistance modulus
+                Prof1.Wply = Wply * 1000
                 Prof1.Iz = Iz * 10000
-                Prof1.Welz1 = Welz
-                Prof1.Wplz = Wplz
-                Prof1.Ix = It
+                Prof1.Welz1 = Welz * 1000
+                Prof1.Wplz = Wplz * 1000
+                Prof1.Ix = It * 10000
                 Prof1.ezel = Prof1.h / 2
                 Prof1.IdGr = 140
                 Prof1.IdCc = 14
@@ -1544,9 +1544,9 @@ Public Module GlobalProfile
         dataFile = DatafolderMain + "ProfListSteel.dat"
         Dim binaryFmt As New BinaryFormatter
         Try
-            Dim inFile As New FileStream(dataFile, FileMode.Open)
-            ProfListSteel = CType(binaryFmt.Deserialize(inFile), List(Of sProf))
-            inFile.Close()
+            Using inFile As New FileStream(dataFile, FileMode.Open)
+                ProfListSteel = CType(binaryFmt.Deserialize(inFile), List(Of sProf))
+            End Using
         Catch exp As Exception
             MessageBox.Show(" Error in " & dataFile & " ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
         End Try
