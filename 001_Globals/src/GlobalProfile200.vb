@@ -239,6 +239,20 @@ Public Module GlobalProfile200
         Prof221 = GlobalProfile.Prof
 
         With Prof221
+            .dimRecord = New List(Of GlobalVariables.sProfRecord)()
+            .propRecord = New List(Of GlobalVariables.sProfRecord)()
+            .effRecord = New List(Of GlobalVariables.sProfRecord)()
+            .capRecord = New List(Of GlobalVariables.sProfRecord)()
+            .iRect = New List(Of GlobalProfile.sRect)()
+            .Rect = New List(Of GlobalProfile.sRect)()
+            .RectN = New List(Of GlobalProfile.sRect)()
+            .RectMy1 = New List(Of GlobalProfile.sRect)()
+            .RectMy2 = New List(Of GlobalProfile.sRect)()
+            .RectMz = New List(Of GlobalProfile.sRect)()
+            .RectEff = New List(Of GlobalProfile.sRect)()
+            .RectWeld = New List(Of GlobalProfile.sRect)()
+            .stressPoint = New List(Of GlobalProfile.sStress)()
+
             .Id = 221
             .respCopehole = True 'Schweisslochausklinkung automatisch
             .h = 600
@@ -302,7 +316,7 @@ Public Module GlobalProfile200
             .tw = 11.5
             .tf = 18
             .a = 0
-            .Name = "L " & .h & "x" & .b2 & "x" & .tw & "x" & .tf2 & "/" & .a
+            .Name = "L " & .h & "x" & .b & "x" & .tw & "x" & .tf & "/" & .a
             'Bemassung
             .dimRecord.Clear()
             myApp.Symbol = "h ="
