@@ -99,7 +99,9 @@ Partial Public Class frmProfile
         ' The Graphics is released once drawing is done; the bitmap itself lives on as Pic1's
         ' image.
         grA.Dispose()
+        Dim oldImage As Image = Pic1.Image
         Pic1.Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Pic1.Image = bitmapA
     End Sub
     Private Sub frmProfC_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
@@ -702,6 +704,8 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
         e.Graphics.FillRectangle(Brushes.SteelBlue, e.Bounds)
         Dim f As New Font("Arial", 9.0F, FontStyle.Bold)
         e.Graphics.DrawString(e.Header.Text, f, Brushes.White, CType(e.Bounds, RectangleF), sFormat)
+        f.Dispose()
+        sFormat.Dispose()
     End Sub
 
     Private Sub treeW1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
