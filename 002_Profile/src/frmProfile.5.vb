@@ -77,12 +77,14 @@ End Sub
     ''' header paint.
     ''' </summary>
     Private Sub lvwProfCap_DrawColumnHeader(sender As Object, e As DrawListViewColumnHeaderEventArgs) Handles lvwProfCap.DrawColumnHeader
-        Dim i As StringFormat = New StringFormat()
-        i.LineAlignment = StringAlignment.Center
-        e.DrawBackground()
-        e.Graphics.FillRectangle(Brushes.SteelBlue, e.Bounds)
-        Dim cHeader As Font = New Font("Arial", 9, FontStyle.Bold)
-        e.Graphics.DrawString(e.Header.Text, cHeader, Brushes.White, e.Bounds, i)
+        Using i As StringFormat = New StringFormat()
+            i.LineAlignment = StringAlignment.Center
+            e.DrawBackground()
+            e.Graphics.FillRectangle(Brushes.SteelBlue, e.Bounds)
+            Using cHeader As Font = New Font("Arial", 9, FontStyle.Bold)
+                e.Graphics.DrawString(e.Header.Text, cHeader, Brushes.White, e.Bounds, i)
+            End Using
+        End Using
     End Sub
 
     Private Sub ListViewProfList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -152,7 +154,7 @@ End Sub
     End Sub
 
     Private Sub frmProfile_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-
+        RemoveHandler Microsoft.Win32.SystemEvents.UserPreferenceChanged, AddressOf SystemEvents_userpreferencechangeseventhandler
     End Sub
 
     Private Sub lvwWelded_FontChanged(sender As Object, e As EventArgs) Handles lvwWelded.FontChanged
@@ -204,12 +206,14 @@ End Sub
         End If
     End Sub
     Private Sub lvwProf100Dim_DrawColumnHeader(sender As Object, e As DrawListViewColumnHeaderEventArgs) Handles lvwProf100Dim.DrawColumnHeader
-        Dim i As StringFormat = New StringFormat()
-        i.LineAlignment = StringAlignment.Center
-        e.DrawBackground()
-        e.Graphics.FillRectangle(Brushes.SteelBlue, e.Bounds)
-        Dim cHeader As Font = New Font("Arial", 9, FontStyle.Bold)
-        e.Graphics.DrawString(e.Header.Text, cHeader, Brushes.White, e.Bounds, i)
+        Using i As StringFormat = New StringFormat()
+            i.LineAlignment = StringAlignment.Center
+            e.DrawBackground()
+            e.Graphics.FillRectangle(Brushes.SteelBlue, e.Bounds)
+            Using cHeader As Font = New Font("Arial", 9, FontStyle.Bold)
+                e.Graphics.DrawString(e.Header.Text, cHeader, Brushes.White, e.Bounds, i)
+            End Using
+        End Using
     End Sub
 
     ''' <summary>
