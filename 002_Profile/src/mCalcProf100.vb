@@ -53,7 +53,7 @@ Public Module mCalcProf100
         slend = 14 * prof.tf1 * prof.epsilon
         prof.flangeSlendSymbol = "Flange: c=" & prof.cf1
         prof.flangeSlendValue = "<=" & Format(slend, "#0.0")
-        If prof.c < slend Then
+        If prof.cf1 < slend Then
             prof.flangeSlendComment = "OK"
         Else
             prof.flangeSlendComment = "NOK"
@@ -84,7 +84,7 @@ Public Module mCalcProf100
         ' Splits Ax between the directions in proportion to depth and width, e.g. Ax=1000, h=300,
         ' b1=200 gives Az=600.
         prof.Az = prof.Ax * prof.h / (prof.b1 + prof.h)
-        prof.Ay = prof.Ax * prof.b / (prof.b1 + prof.h)
+        prof.Ay = prof.Ax * prof.b1 / (prof.b1 + prof.h)
 
     End Sub
 
