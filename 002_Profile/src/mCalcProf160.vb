@@ -30,8 +30,8 @@ Public Module mCalcProf160
                 prof.c = prof.b - prof.tw
 
                 prof.Az = prof.tw * prof.h
-                ' The parallel-axis term adds Ax times the squared offsets ey and ez to Iy + Iz,
-                ' using Iz as it stands at this point.
+                ' The parallel-axis term adds Ax times the squared offsets ey and ez to Iy + Iz;
+                ' Id 163 takes it again below, once its own Iz is set.
                 prof.Ip = prof.Iy + prof.Iz + prof.Ax * (prof.ey ^ 2 + prof.ez ^ 2)
                 ' Torsion constant as the sum of thin-rectangle terms, length times thickness
                 ' cubed over 3, for the flange and the web.
@@ -42,6 +42,7 @@ Public Module mCalcProf160
                 If prof.Id = 163 Then
                     'W section
                     prof.Iz = (prof.tf * prof.b ^ 3 + prof.hw * prof.tw ^ 3) / 12 + prof.b * prof.tf * (prof.b / 2 - prof.cy) ^ 2 + prof.hw * prof.tw * (prof.cy - prof.tw / 2) ^ 2
+                    prof.Ip = prof.Iy + prof.Iz + prof.Ax * (prof.ey ^ 2 + prof.ez ^ 2)
                 End If
 
                 'sort as per code standard
