@@ -124,7 +124,7 @@ Public Module mCalcProf300
                 'web 1
                 rect.b = 10.0
                 rect.h = 560.0
-                rect.y = -10.0
+                rect.y = -rect.b / 2.0
                 rect.z = 20.0
                 prof.Rect.Add(rect)
                 'flange 2
