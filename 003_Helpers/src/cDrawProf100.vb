@@ -56,7 +56,8 @@ Public Class cDrawProf100
             Case 161 To 164
                 PrepareDrawLrolled(prof)
                 ' Shifts the drawing left by half the scaled leg width b. The dimension branch for
-                ' ids 161 to 164 shifts it back by the same amount once its labels are drawn.
+                ' ids 161 to 164 shifts it back by the same amount once its labels are drawn, and
+                ' the effect branch shifts it back once the effect view is drawn.
                 gr.TranslateTransform(-SCF * prof.b / 2, 0, MatrixOrder.Append)
                 gr.DrawPath(Pens.Blue, path)
                 gr.FillPath(GlobalWritePrint.Prof100Hatch, path)
@@ -95,6 +96,7 @@ Public Class cDrawProf100
                 Case 22 '"Korrosjon"
                 Case 23 '"Brannmotstand"
             End Select
+            If prof.Id >= 161 AndAlso prof.Id <= 164 Then gr.TranslateTransform(SCF * prof.b / 2, 0, MatrixOrder.Append)
         End If
 
         DrawTextBox(prof.Name, Font, -OrigoX + Gap05, -OrigoY + Gap05, "R", "B")
@@ -175,14 +177,14 @@ Public Class cDrawProf100
             DrawDim(SCF * -Prof.b1 / 2, SCF * Prof.h + Ext20, SCF * Prof.b1, "H", "b", Font)
             DrawDim(SCF * -Prof.b1 / 2 - Ext20, 0, SCF * Prof.h, "V", "h", Font)
             DrawDim(SCF * -Prof.b1 / 2, SCF * Prof.h / 4, SCF * Prof.tw, "HR", "tw", Font)
-            ' The radius label is pulled in by 0.2·r2 from the corner at (b1/2, -h/2). With r2 =
+            ' The radius label is pulled in by 0.2·r2 from the corner at (b1/2, 0). With r2 =
             ' 20 that puts it 4 units inside on each axis.
-            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), SCF * -(Prof.h / 2 - 0.2 * Prof.r2), SCF * Prof.r2, "R1", "ro", Font)
+            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), SCF * (0.2 * Prof.r2), SCF * Prof.r2, "R1", "ro", Font)
         Else
             DrawDim(SCF * -Prof.b1 / 2, SCF * Prof.h + Ext20, SCF * Prof.b1, "H", Prof.b1, Font)
             DrawDim(SCF * -Prof.b1 / 2 - Ext20, 0, SCF * Prof.h, "V", Prof.h, Font)
             DrawDim(SCF * -Prof.b1 / 2, SCF * Prof.h / 4, SCF * Prof.tw, "HR", Prof.tw, Font)
-            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), SCF * -(Prof.h / 2 - 0.2 * Prof.r2), SCF * Prof.r2, "R1", Prof.r2, Font)
+            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), SCF * (0.2 * Prof.r2), SCF * Prof.r2, "R1", Prof.r2, Font)
             ' The centre-of-gravity mark at mid-height on the axis is drawn only in the value
             ' branch.
             DrawCOG(0, SCF * Prof.h / 2, Font)
