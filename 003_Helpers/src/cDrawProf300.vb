@@ -17,7 +17,7 @@ Public Module mDrawProfile
                 Dim cDP As New cDrawProf100(bmA, FontSz, g)
                 cDP.DrawProf100(prof)
                 GlobalVariables.OrigoX = cDP.OrigoX : GlobalVariables.OrigoY = cDP.OrigoY
-            Case 151, 152, 153
+            Case 150, 151, 152
                 Dim cDP As New cDrawProf300(bmA, FontSz, g)
                 cDP.DrawProf300(prof)
                 GlobalVariables.OrigoX = cDP.OrigoX : GlobalVariables.OrigoY = cDP.OrigoY
