@@ -608,6 +608,7 @@ Public Class cDrawUtility
 				DrawTextBox(text, font, X + Ext10, Y, Dir, "W")
 
 		End Select
+		PointLead.Dispose()
 
 	End Sub
 
@@ -663,6 +664,7 @@ Public Class cDrawUtility
 		gr.DrawEllipse(GlobalWritePrint.BlackPen2, posRect)
 		gr.FillEllipse(Brushes.White, posRect)
 		gr.DrawString(text, font, GlobalWritePrint.Blackbrush, posRect, sf)
+		PointLead.Dispose()
 
 	End Sub
 
@@ -973,7 +975,7 @@ Public Class cDrawUtility
 					gr.FillRectangles(Brushes.Black, RectN)
 					gr.DrawRectangles(GlobalWritePrint.BlackPen0, RectN)
 					For i = 0 To RectN.Count - 1
-						DrawText(String.Format(GlobalProfile.Prof.RectN(i).b, "#0") + "x" + String.Format(GlobalProfile.Prof.RectN(i).h, "#0"), Font, RectN(i).X + SCF * GlobalProfile.Prof.RectN(i).b, RectN(i).Y, "UR")
+						DrawText(Format(GlobalProfile.Prof.RectN(i).b, "#0") + "x" + Format(GlobalProfile.Prof.RectN(i).h, "#0"), Font, RectN(i).X + SCF * GlobalProfile.Prof.RectN(i).b, RectN(i).Y, "UR")
 					Next
 
 
@@ -988,7 +990,7 @@ Public Class cDrawUtility
 					gr.FillRectangles(Brushes.Black, RectMy1)
 					gr.DrawRectangles(GlobalWritePrint.BlackPen0, RectMy1)
 					For i = 0 To RectMy1.Count - 1
-						DrawText(String.Format(GlobalProfile.Prof.RectMy1(i).b, "#0") + "x" + String.Format(GlobalProfile.Prof.RectMy1(i).h, "#0"), Font, RectMy1(i).X + SCF * GlobalProfile.Prof.RectMy1(i).b, RectMy1(i).Y, "UR")
+						DrawText(Format(GlobalProfile.Prof.RectMy1(i).b, "#0") + "x" + Format(GlobalProfile.Prof.RectMy1(i).h, "#0"), Font, RectMy1(i).X + SCF * GlobalProfile.Prof.RectMy1(i).b, RectMy1(i).Y, "UR")
 					Next
 					DrawCOGEZ(0, GlobalProfile.Prof.ezeffMy1, Font)
 				End If
@@ -998,7 +1000,7 @@ Public Class cDrawUtility
 					gr.FillRectangles(Brushes.Black, RectMy2)
 					gr.DrawRectangles(GlobalWritePrint.BlackPen0, RectMy2)
 					For i = 0 To RectMy2.Count - 1
-						DrawText(String.Format(GlobalProfile.Prof.RectMy2(i).b, "#0") + "x" + String.Format(GlobalProfile.Prof.RectMy2(i).h, "#0"), Font, RectMy2(i).X + SCF * GlobalProfile.Prof.RectMy2(i).b, RectMy2(i).Y, "UR")
+						DrawText(Format(GlobalProfile.Prof.RectMy2(i).b, "#0") + "x" + Format(GlobalProfile.Prof.RectMy2(i).h, "#0"), Font, RectMy2(i).X + SCF * GlobalProfile.Prof.RectMy2(i).b, RectMy2(i).Y, "UR")
 					Next
 					DrawCOGEZ(0, GlobalProfile.Prof.ezeffMy2, Font)
 				End If
@@ -1008,7 +1010,7 @@ Public Class cDrawUtility
 					gr.FillRectangles(Brushes.Black, RectMz)
 					gr.DrawRectangles(GlobalWritePrint.BlackPen0, RectMz)
 					For i = 0 To RectMz.Count - 1
-						DrawText(String.Format(GlobalProfile.Prof.RectMz(i).b, "#0") + "x" + String.Format(GlobalProfile.Prof.RectMz(i).h, "#0"), Font, RectMz(i).X + SCF * GlobalProfile.Prof.RectMz(i).b, RectMz(i).Y, "UR")
+						DrawText(Format(GlobalProfile.Prof.RectMz(i).b, "#0") + "x" + Format(GlobalProfile.Prof.RectMz(i).h, "#0"), Font, RectMz(i).X + SCF * GlobalProfile.Prof.RectMz(i).b, RectMz(i).Y, "UR")
 					Next
 					' For Mz the centroid moves sideways (eyeffMz), so DrawCOGEY is used and its
 					' horizontal offset is dimensioned.
@@ -1118,7 +1120,7 @@ Public Class cDrawUtility
 			Case 100 To 399, 500 To 600
 				If localY <> 0 Then DrawDim(-SCF * GlobalProfile.Prof.b1 / 4, 0, localY, "V", Format(Y, "#0.0"), font)
 			Case 400 To 450
-				If localY <> 0 Then DrawDim(-Ext20, 0, localY, "V", String.Format(Y, "#0.0"), font)
+				If localY <> 0 Then DrawDim(-Ext20, 0, localY, "V", Format(Y, "#0.0"), font)
 		End Select
 
 	End Sub
@@ -1140,7 +1142,7 @@ Public Class cDrawUtility
 		gr.DrawLine(normalPen, localX, localY + Ext15, localX, localY - Ext15)
 		DrawTextBox("z", Font, localX + Gap05, localY - Ext15, "UR", "W")
 
-		If localX <> 0 Then DrawDim(localX, SCF * GlobalProfile.Prof.ezel / 2, -localX, "HL", String.Format(X, "#0.0"), Font)
+		If localX <> 0 Then DrawDim(localX, SCF * GlobalProfile.Prof.ezel / 2, -localX, "HL", Format(X, "#0.0"), Font)
 
 	End Sub
 
@@ -1444,7 +1446,7 @@ Public Class cDrawUtility
 		Y = SCF * (prof.tf1 + alpha * prof.b1 / 2)
 		path.AddArc(X, Y, 2 * SCF * prof.r1, 2 * SCF * prof.r1, 270, -90)
 
-		Y = SCF * (prof.h - prof.tf1 - 0.08 * prof.b1 / 2 - 2 * prof.r1)
+		Y = SCF * (prof.h - prof.tf1 - alpha * prof.b1 / 2 - 2 * prof.r1)
 		path.AddArc(X, Y, 2 * SCF * prof.r1, 2 * SCF * prof.r1, 180, -90)
 
 		X = SCF * (prof.b1 / 2 - 2 * prof.r2)
