@@ -199,9 +199,8 @@ Public Class cPrintProfile
         ' 120.
         k = CInt(GlobalWritePrint.A4.Row)
         k = CInt(k + GlobalWritePrint.A4.RowHeight_A8)
-        ' The loop stops at Count - 2, so the last propRecord entry is not printed and a one-entry
-        ' list prints nothing.
-        For i = 0 To GlobalProfile.Prof.propRecord.Count - 2
+        ' The loop runs to Count - 1, so every propRecord entry is printed.
+        For i = 0 To GlobalProfile.Prof.propRecord.Count - 1
             strT = GlobalProfile.Prof.propRecord(i).Symbol
             strT = strT + GlobalProfile.Prof.propRecord(i).Value
             prgr.DrawString(strT, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(1), k)
@@ -217,8 +216,8 @@ Public Class cPrintProfile
         ' Starts one row below the shared heading, in the second quarter column beside the
         ' property list.
         k = CInt(GlobalWritePrint.A4.Row + GlobalWritePrint.A4.RowHeight_A8)
-        ' Also stops at Count - 2, leaving out the last capRecord entry.
-        For i = 0 To GlobalProfile.Prof.capRecord.Count - 2
+        ' Also runs to Count - 1, printing every capRecord entry.
+        For i = 0 To GlobalProfile.Prof.capRecord.Count - 1
             strT = GlobalProfile.Prof.capRecord(i).Symbol
             strT = strT + GlobalProfile.Prof.capRecord(i).Value
             prgr.DrawString(strT, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(2), k)
