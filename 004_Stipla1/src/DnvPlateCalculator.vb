@@ -200,6 +200,7 @@ Public Module DnvPlateCalculator
         Else
             pdSd = pd_C + xLen * (pd_A - pd_C) / L
         End If
+        pdm = pdSd
 
         '*************************************************
         '*** Ch 4.5 Lateral Loaded Plate Panels
@@ -490,7 +491,7 @@ Public Module DnvPlateCalculator
                     Ck = 0.9 / t
                 End If
                 tau_Rd = (Ck / gm) * ReH / Math.Sqrt(3)                         '6.8.4.2 
-                eta = tau / tau_Rd
+                eta = Math.Abs(tau) / tau_Rd
                 dnvP.resBuckling(0) = "UF = Tau/TauRd = "
                 dnvP.resBuckling(1) = Format(tau, "0.0") & "/" & Format(tau_Rd, "0.0") & " = "
                 dnvP.resBuckling(2) = Format(eta, "0.00")
