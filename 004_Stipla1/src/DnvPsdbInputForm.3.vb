@@ -82,12 +82,13 @@ Partial Public Class DnvPsdbInputForm
             Else
                 str = "WSD - n0 = " & Format(SetupStipla.n0Basic, "#0.00")
                 .cells(kRow, 1) = str
+                .range(.cells(kRow, 1), .cells(kRow, n)).merge
                 kRow = kRow + 1
                 str = "RP-nallow = " & Format(GlobalParameter.ufAllowRP, "#0.00")
                 .cells(kRow, 1) = str
             End If
 
-            .range("A3:S3").Merge()
+            .range(.cells(kRow, 1), .cells(kRow, n)).merge
 
             'Add Info concerning stability calc
             kRow = kRow + 1
@@ -115,7 +116,7 @@ Partial Public Class DnvPsdbInputForm
             End If
             .cells(kRow, 1) = str
 
-            .range("A3:S3").Merge()
+            .range(.cells(kRow, 1), .cells(kRow, n)).merge
 
             kRow = kRow + 1
             For lCol = 1 To nColumns
@@ -222,14 +223,14 @@ Partial Public Class DnvPsdbInputForm
             Next 'i
 
             'Change borders
-            With .range(.cells(7, 1), .cells(kRow, n))
-                ' Line style 1 is Excel's continuous line. The range starts at row 7, the title
-                ' row in the LRFD layout, and ends at the last data row and column n.
+            With .range(.cells(kRow - lv.Items.Count, 1), .cells(kRow, n))
+                ' Line style 1 is Excel's continuous line. The range starts at the column title
+                ' row and ends at the last data row and column n.
                 .borders.linestyle = 1
             End With
 
             'Text (section(s), Plate(s), Stiffener(s)
-            .range(.cells(7, 1), .cells(kRow, n)).horizontalalignment = 3
+            .range(.cells(kRow - lv.Items.Count, 1), .cells(kRow, n)).horizontalalignment = 3
 
             'Align column A left
             .columns("A").horizontalalignment = 2
