@@ -193,6 +193,10 @@ Partial Public Class DnvPsdbInputForm
 
             ' Set after all columns exist, so every column is sized to its header and contents.
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
+            ' Rows stay in dnvPSDBList order, as every handler takes the row index as the list index.
+            For Each c As DataGridViewColumn In .Columns
+                c.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
         End With
 
 
