@@ -60,6 +60,7 @@ Partial Public Class DnvPsdbInputForm
 					End If
 				Catch ex As Exception
 					MessageBox.Show("Please enter a valid number.", "Invalid Input", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+					e.Cancel = True
 					Exit Select
 				End Try
 				dnvPSDBList.Insert(row, psdbEntry)
@@ -391,6 +392,7 @@ Partial Public Class DnvPsdbInputForm
 		Dim newfrmProfile As New Profile.frmProfile
 
 		result = newfrmProfile.ShowDialog(Me)
+		newfrmProfile.Dispose()
 		' On OK, ResultsOK is set to False, and then WriteDataGridView and FillDataGridView run in
 		' that order. Other dialog results leave the lists as the dialog left them.
 		If result = DialogResult.OK Then
