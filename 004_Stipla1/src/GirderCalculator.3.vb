@@ -285,9 +285,9 @@ Partial Public Module GirderCalculator
         ResG.RP_GiBuckPl2(4) = ufAllowRP    '1.1  for export to Excel
 
         'Kontrolle aller Tragfaehigkeiten
-        uf1 = uf2s
-        ' uf1 was overwritten with uf2s just before, so the Nysd/ne ratio written to RP_GiBuck is
-        ' displayed but does not enter the returned maximum.
+        If uf2s > uf1 Then uf1 = uf2s
+        ' uf1 still holds the Nysd/ne ratio written to RP_GiBuck, so that ratio is displayed and
+        ' also enters the returned maximum.
         If uf2p > uf1 Then uf1 = uf2p
         Return uf1
 
