@@ -140,9 +140,8 @@ Partial Public Module GirderCalculator
         Else
             GlobalParameter.fet = (m + 2 * (GlobalParameter.sth / ue) ^ 2) * ulp * (GlobalParameter.sttw / GlobalParameter.sth) ^ 2
         End If
-        ' This block is gated on responsestiff rather than responsegird; both gates use the same
-        ' limit of 7.
-        If GlobalParameter.responsestiff < 7 Then
+        ' This block is gated on responsegird with the same limit of 7 as the full-length block.
+        If GlobalParameter.responsegird < 7 Then
             n = Sqrt(GlobalParameter.fys / GlobalParameter.fet)
             g = 0.35 * (n - 0.6)
             trykk = 1 + g + n ^ 2
@@ -162,7 +161,7 @@ Partial Public Module GirderCalculator
         Else
             GlobalParameter.fet = (m + 2 * (GlobalParameter.sth / ue) ^ 2) * ulp * (GlobalParameter.sttw / GlobalParameter.sth) ^ 2
         End If
-        If GlobalParameter.responsestiff < 7 Then
+        If GlobalParameter.responsegird < 7 Then
             n = Sqrt(GlobalParameter.fys / GlobalParameter.fet)
             g = 0.35 * (n - 0.6)
             trykk = 1 + g + n ^ 2
@@ -185,7 +184,7 @@ Partial Public Module GirderCalculator
         If GlobalParameter.lamdapl > 0.2 Then
             GlobalParameter.fkp = fyeq * (trykk - Sqrt(trykk ^ 2 - 4 * (GlobalParameter.lamdapl) ^ 2)) / 2 / (GlobalParameter.lamdapl) ^ 2
         Else
-            GlobalParameter.fkp = GlobalParameter.fyp
+            GlobalParameter.fkp = fyeq
         End If
         Dim taux As Single
         Dim taul As Single
