@@ -32,6 +32,7 @@ Partial Public Module GirderCalculator
 
         ' rFactor lowers the 72·eps web limit and the 0.83 kstiff bound in the plastic block, and
         ' is the sFactor value for the stockiest webs: 1.2 below 400, 1.05 from 400 up.
+        prolfys = GlobalParameter.fys
         If prolfys < 400 Then
             rFactor = 1.2
         Else
@@ -471,7 +472,7 @@ Partial Public Module GirderCalculator
             iyrep = iyrep + GlobalParameter.lewe * GlobalParameter.t * zpn ^ 2 + GlobalParameter.stb * GlobalParameter.sttf * (GlobalParameter.sthw + GlobalParameter.t / 2 + GlobalParameter.sttf / 2 - zpn) ^ 2
             ' The strip ue is measured from the plate top, and the remaining strip puz + ul begins
             ' above ue plus the hole.
-            iyrep = iyrep + ue * GlobalParameter.sttw * (zpn - ue / 2) ^ 2
+            iyrep = iyrep + ue * GlobalParameter.sttw * (zpn - GlobalParameter.t / 2 - ue / 2) ^ 2
             iyrep = iyrep + (puz + ul) * GlobalParameter.sttw * ((puz + ul) / 2 + dea + ue + GlobalParameter.t / 2 - zpn) ^ 2
             zpr = GlobalParameter.sth + GlobalParameter.t / 2 - zpn
             GlobalParameter.wep2 = iyrep / zpn
@@ -490,6 +491,7 @@ Partial Public Module GirderCalculator
         GlobalParameter.vsd = Math.Abs(GlobalParameter.psd * GlobalParameter.lm * GlobalParameter.lg / 2 / 1000 + GlobalParameter.v1)
 
         GlobalParameter.ufv = GlobalParameter.vsd / GlobalParameter.vrd
+        rho = 0
 
 
         ' The high-shear reduction applies only when utilization exceeds 0.5, with response_shear
