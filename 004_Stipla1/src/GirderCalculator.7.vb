@@ -81,7 +81,7 @@ Partial Public Module GirderCalculator
             myk = 1.12 / (1 + (1.75 / myk))
             If myk > 1 Then myk = 1
         Else
-            myk = 0.4 + 7 * (lg / Math.Sqrt(3))
+            myk = 0.4 + 7 * (lg / (l1 * Math.Sqrt(3)))
         End If
 
         Dim mym As Single
@@ -90,7 +90,7 @@ Partial Public Module GirderCalculator
             mym = 1.12 / (1 + (1.75 / mym))
             If mym > 1 Then mym = 1
         Else
-            mym = 0.4 + 7 * (lg / Math.Sqrt(3))
+            mym = 0.4 + 7 * (lg / (l2 * Math.Sqrt(3)))
         End If
 
         ' The result is stored in shared state rather than returned, so the code that reads ce
