@@ -26,7 +26,7 @@ Partial Public Module GirderCalculator
             ' Plane-stress von Mises combination. For example, sig 100, sigx 50 and Tau 0 give
             ' sqrt(10000 + 2500 - 5000) = 86.6.
             sigv1 = Math.Sqrt(sig ^ 2 + GlobalParameter.sigx1 ^ 2 - sig * GlobalParameter.sigx1 + 3 * GlobalParameter.Tau1 ^ 2)
-            sig = GlobalParameter.sigy3 + sigb2
+            sig = GlobalParameter.sigy3 + sigb1
             sigv3 = Math.Sqrt(sig ^ 2 + GlobalParameter.sigx3 ^ 2 - sig * GlobalParameter.sigx3 + 3 * GlobalParameter.Tau3 ^ 2)
 
 
@@ -149,20 +149,23 @@ Partial Public Module GirderCalculator
             sigv1 = Math.Sqrt(GlobalParameter.sigy1 ^ 2 + GlobalParameter.sigx1 ^ 2 - GlobalParameter.sigy1 * GlobalParameter.sigx1 + 3 * GlobalParameter.Tau1 ^ 2)
             ' The pressure moment is divided by the residual capacity ReHd*(1 - sigv1/ReHd) = ReHd
             ' - sigv1. For example, lg 5000, lm 3000, psd 0.1 and mcs 12 give 6.25e8. With ReHd
-            ' 300 and sigv1 100, the result is 6.25e8/200 = 3.125e6. sigv1 must stay below ReHd
-            ' for a positive result.
+            ' 300 and sigv1 100, the result is 6.25e8/200 = 3.125e6. At or above ReHd no modulus
+            ' suffices, so the requirement is taken as infinite.
             unity_zp(0) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigv1 / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigv1 >= GlobalParameter.ReHd Then unity_zp(0) = Single.PositiveInfinity
 
             'SagP
             punat = "2"
             sigv2 = Math.Sqrt(GlobalParameter.sigy2 ^ 2 + GlobalParameter.sigx2 ^ 2 - GlobalParameter.sigy2 * GlobalParameter.sigx2 + 3 * GlobalParameter.Tau2 ^ 2)
             unity_zp(1) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcf / (1 - sigv2 / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigv2 >= GlobalParameter.ReHd Then unity_zp(1) = Single.PositiveInfinity
 
             ' set zp = max
             punat = "3"
             sigv3 = Math.Sqrt(GlobalParameter.sigy3 ^ 2 + GlobalParameter.sigx3 ^ 2 - GlobalParameter.sigy3 * GlobalParameter.sigx3 + 3 * GlobalParameter.Tau3 ^ 2)
 
             unity_zp(2) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigv3 / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigv3 >= GlobalParameter.ReHd Then unity_zp(2) = Single.PositiveInfinity
             ' The search starts at point 3 and is overridden only by a strictly larger point 2,
             ' then point 1, so ties favour 3. Points 1 and 3 divide by wep_yield1 and point 2 by
             ' wep_yield2.
@@ -195,11 +198,13 @@ Partial Public Module GirderCalculator
             ' The stiffener side reduces capacity by the transverse stress magnitude alone, not by
             ' the von Mises value.
             unity_zs(0) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigyzd >= GlobalParameter.ReHd Then unity_zs(0) = Single.PositiveInfinity
 
             punatG = "3"
             sigyzd = Math.Abs(GlobalParameter.sigy3)
 
             unity_zs(1) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigyzd >= GlobalParameter.ReHd Then unity_zs(1) = Single.PositiveInfinity
 
             'Sagg Side
             'Pos P - Neg S
@@ -211,6 +216,7 @@ Partial Public Module GirderCalculator
             ' Point 2 seeds tol3 with mcf. Points 3 and 1 replace it only when strictly larger,
             ' and their ufzs is taken against weg_yield1.
             tol3 = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcf / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigyzd >= GlobalParameter.ReHd Then tol3 = Single.PositiveInfinity
             GlobalParameter.ufzs = tol3 / GlobalParameter.weg_yield2
 
             If unity_zs(1) > tol3 Then
@@ -229,12 +235,14 @@ Partial Public Module GirderCalculator
             sigvmd = Math.Sqrt(GlobalParameter.sigy2 ^ 2 + GlobalParameter.sigx2 ^ 2 - GlobalParameter.sigy2 * GlobalParameter.sigx2 + 3 * GlobalParameter.Tau2 ^ 2)
             punat = "2"
             tol2 = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.msf / (1 - sigvmd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigvmd >= GlobalParameter.ReHd Then tol2 = Single.PositiveInfinity
             GlobalParameter.ufzp = tol2 / GlobalParameter.wep_yield2
 
             punatG = "2"
             sigyzd = Math.Abs(GlobalParameter.sigy2)
 
             tol3 = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.msf / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
+            If sigyzd >= GlobalParameter.ReHd Then tol3 = Single.PositiveInfinity
             GlobalParameter.ufzs = tol3 / GlobalParameter.weg_yield2
 
         End If
