@@ -253,6 +253,7 @@ Partial Public Module GirderCalculator
             cyg1 = (-SigySd / sigxrdc1) ^ 2 - Crit * ((-SigxSd * -SigySd) / cxp / fyp / sigxrdc1)
             If cyg1 >= 1.0 Then
                 Dim Message As String = "Cy neg root for plate: 1 , ref eq 7.16. Decrease Sigy-stress "
+                MessageBox.Show(Message, Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                 Exit Sub
             Else
                 cyg1 = Math.Sqrt(1 - cyg1)
@@ -264,6 +265,7 @@ Partial Public Module GirderCalculator
             cyg2 = (-SigySd / sigxrdc1) ^ 2 - Crit * ((-SigxSd * -SigySd) / cxp / fyp / sigxrdc1)
             If cyg2 >= 1.0 Then
                 Dim Message As String = "Cy neg root for plate: 2 , ref eq 7.16. Decrease Sigy-stress "
+                MessageBox.Show(Message, Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                 Exit Sub
             Else
                 cyg2 = Math.Sqrt(1 - cyg2)
