@@ -372,6 +372,7 @@ Public Class frmDnvG
 
         Dim frmProfile As Profile.frmProfile = New Profile.frmProfile()
         result = frmProfile.ShowDialog(Me)
+        frmProfile.Dispose()
 
         If result = DialogResult.OK Then
 
@@ -410,6 +411,7 @@ Public Class frmDnvG
 
         Dim frmProfile As Profile.frmProfile = New Profile.frmProfile()
         result = frmProfile.ShowDialog(Me)
+        frmProfile.Dispose()
 
         If result = DialogResult.OK Then
 
@@ -447,6 +449,7 @@ Public Class frmDnvG
 
         'Show dialog and get result
         result = frmDnvGgird.ShowDialog(Me)
+        frmDnvGgird.Dispose()
 
         ' Any result other than OK or Cancel keeps what the dialog wrote into dnvG.
         If result = DialogResult.OK Then
@@ -1431,8 +1434,7 @@ Public Class frmDnvG
     End Sub
 
     ''' <summary>
-    ''' Stores the continuous-stiffener flag without recalculating, so it takes effect on the next
-    ''' UpdateCalc started by another change. WriteInput also reaches this handler whenever it
+    ''' Stores the continuous-stiffener flag and recalculates. WriteInput also reaches this handler whenever it
     ''' changes the box's state.
     ''' </summary>
     Private Sub chkContStiff_CheckedChanged(sender As Object, e As EventArgs) Handles chkContStiff.CheckedChanged
@@ -1442,6 +1444,8 @@ Public Class frmDnvG
         Else
             GlobalStipla.dnvG.respContstiff = False
         End If
+
+        UpdateCalc()
 
     End Sub
 
