@@ -62,10 +62,16 @@ Public Class frmDnvGgird
         End If
         If dnvG.respGirdRec Then
             chkGirdRec.Checked = True
+            txt20.Enabled = False
+            grpCont.Enabled = False
+            grpSnipe.Enabled = False
 
 
         Else
             chkGirdRec.Checked = False
+            txt20.Enabled = True
+            grpCont.Enabled = True
+            grpSnipe.Enabled = True
 
 
         End If
