@@ -31,7 +31,6 @@ Public Class frmDnvP1pic
         pic1.Dock = DockStyle.Fill
         Dim bmap As Bitmap = New Bitmap(pic1.Width, pic1.Height)
         Dim g As Graphics = Graphics.FromImage(bmap)
-        g = Graphics.FromImage(bmap)
         g.Clear(Color.White)
         g.SmoothingMode = SmoothingMode.AntiAlias
 
@@ -53,7 +52,9 @@ Public Class frmDnvP1pic
         ' The drawing is complete here, so the Graphics can be released before the bitmap is
         ' shown.
         g.Dispose()
+        Dim oldImage As Image = pic1.Image
         pic1.Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         pic1.Image = bmap
     End Sub
 
