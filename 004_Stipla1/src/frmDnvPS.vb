@@ -309,7 +309,7 @@ Public Class frmDnvPS
     ''' <summary>
     ''' Lg must be at least 50 and no less than s1+s2. For example, with s1=600 and s2=700, an entry
     ''' of 1000 sets lg to 1300. That clamped value is written straight into dnvPS and shown, and
-    ''' the handler returns without calling UpdateCalc.
+    ''' the handler calls UpdateCalc before it returns.
     ''' </summary>
     Private Sub txt14_Validated(sender As Object, e As EventArgs) Handles txt14.Validated
         Dim x As Single
@@ -324,6 +324,7 @@ Public Class frmDnvPS
                     MessageBox.Show(" Input >= s1+s2 ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                     dnvPS.lg = dnvPS.s1 + dnvPS.s2
                     .Text = Format(dnvPS.lg, "#0")
+                    UpdateCalc()
                     Exit Sub
 
                 Else
@@ -359,6 +360,7 @@ Public Class frmDnvPS
                     MessageBox.Show(" s1 <= L ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                     dnvPS.s1 = dnvPS.l
                     .Text = Format(dnvPS.s1, "#0")
+                    UpdateCalc()
                     .Focus()
                     Exit Sub
 
@@ -557,7 +559,9 @@ Public Class frmDnvPS
         ProfListSteelbu.Clear()
         ProfListSteelbu.AddRange(ProfListSteel)
 
-        result = (New frmProfile).ShowDialog(Me)
+        Using frm As New frmProfile
+            result = frm.ShowDialog(Me)
+        End Using
 
         If result = DialogResult.OK Then
 
@@ -591,7 +595,9 @@ Public Class frmDnvPS
     Private Sub btnCont_Click(sender As Object, e As EventArgs) Handles btnCont.Click
         Dim result As DialogResult
         Dim dnvbu As sStipla = dnvPS
-        result = (New frmDnvPSstiff).ShowDialog(Me)
+        Using frm As New frmDnvPSstiff
+            result = frm.ShowDialog(Me)
+        End Using
 
         If result = DialogResult.OK Then
 
@@ -1266,7 +1272,9 @@ Public Class frmDnvPS
     ''' whatever the user chose.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnDatabase.Click
-        Dim result As DialogResult = (New DnvPsdbInputForm).ShowDialog(Me)
+        Using frm As New DnvPsdbInputForm
+            frm.ShowDialog(Me)
+        End Using
         Main.respProgram = enumProgram.DnvPS
         UpdateCalc()
         WriteInput()
@@ -1279,8 +1287,8 @@ Public Class frmDnvPS
 
     ''' <summary>
     ''' Lt follows the same rules as Lg: at least 50 and no less than the stored s1+s2. A value
-    ''' under s1+s2 is clamped, stored and shown, and the handler returns without calling
-    ''' UpdateCalc.
+    ''' under s1+s2 is clamped, stored and shown, and the handler calls UpdateCalc before it
+    ''' returns.
     ''' </summary>
     Private Sub txt15_Validated(sender As Object, e As EventArgs) Handles txt15.Validated
         Dim x As Single
@@ -1295,6 +1303,7 @@ Public Class frmDnvPS
                     MessageBox.Show(" Input >= s1+s2 ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                     dnvPS.lt = dnvPS.s1 + dnvPS.s2
                     .Text = Format(dnvPS.lt, "#0")
+                    UpdateCalc()
                     Exit Sub
 
                 Else
