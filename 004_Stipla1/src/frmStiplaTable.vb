@@ -66,7 +66,9 @@ Public Class frmStiplaTable
                 myDraw.DrawDnvGTable(GlobalStipla.dnvG)
         End Select
 
+        Dim oldImage1 As Image = PictureBox1.Image
         PictureBox1.Image = Nothing : PictureBox1.Image = fBit : fGraph.Dispose()
+        If oldImage1 IsNot Nothing Then oldImage1.Dispose()
 
 
         'Detaild report
@@ -93,7 +95,9 @@ Public Class frmStiplaTable
                 myDraw2.DrawDnvG_Detailed(GlobalStipla.dnvG)
         End Select
 
+        Dim oldImage2 As Image = PictureBox2.Image
         PictureBox2.Image = Nothing : PictureBox2.Image = fBit2 : fGraph2.Dispose()
+        If oldImage2 IsNot Nothing Then oldImage2.Dispose()
 
 
 
