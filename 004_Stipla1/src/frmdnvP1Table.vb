@@ -52,8 +52,10 @@ Public Class frmdnvP1Table
         End Select
 
         g.Dispose()
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = Nothing
         PictureBox1.Image = bmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub frmdnvP1Table_Load(sender As Object, e As EventArgs) Handles MyBase.Load
