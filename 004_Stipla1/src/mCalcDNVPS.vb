@@ -173,14 +173,14 @@ Partial Public Module mcalcDnvPS
             a1x = 1.12 / (1.0 + 1.75 / a1x)
             If a1x > 1 Then a1x = 1
         Else
-            a1x = 0.4 + 7.0 * (l / Sqrt(3))
+            a1x = 0.4 + 7.0 * (l / (s1 * Sqrt(3)))
         End If
         If l / (s2 * Sqrt(3)) > 1 Then
             a2x = (l / (s2 * Sqrt(3))) ^ 1.6
             a2x = 1.12 / (1.0 + 1.75 / a2x)
             If a2x > 1 Then a2x = 1
         Else
-            a2x = 0.4 + 7.0 * (l / Sqrt(3))
+            a2x = 0.4 + 7.0 * (l / (s2 * Sqrt(3)))
         End If
 
         ' Effective width of plating including curvature 4.3
@@ -307,6 +307,7 @@ Partial Public Module mcalcDnvPS
                 Return
             Else
                 cy1 = Sqrt(1 - cy1)
+                If cy1 > 1.0 Then cy1 = 1.0
             End If
         End If
         ' cy1 and cy2 are also published through GlobalParameter for use outside this routine.
@@ -353,7 +354,7 @@ Partial Public Module mcalcDnvPS
 
         Dim cy2 As Single
         If SigySd < 0 Then
-            cy2 = 0.5 * (Sqrt(4.0 - 3 * (SigySd / fyp) ^ 2) - SigySd / fyp) ' Faulkner suggests a1c
+            cy2 = 0.5 * (Sqrt(4.0 - 3 * (SigySd / fyp) ^ 2) + SigySd / fyp) ' Faulkner suggests a1c
         Else
             ' consider non axial fixity av edge stressx on plate
             If sp2 / t > 120 Then F1 = 0.0 Else F1 = 1 - sp2 / 120 / t
@@ -363,7 +364,7 @@ Partial Public Module mcalcDnvPS
             ' On failure the record's sigy2 is rewritten and the routine stops, as for the first
             ' field. Otherwise cy2 is capped at 1, which a negative interaction term would exceed.
             If cy2 >= 1.0 Then
-                SigySd = sigyR1 * (1 - F1 * SigxSd * SigySd / mgb / fyp / sigyR1)
+                SigySd = sigyR2 * (1 - F1 * SigxSd * SigySd / mgb / fyp / sigyR2)
                 MessageBox.Show(" Cy neg root for plate: 2 , ref eq 7.16, Sigysd <=" & -SigySd, Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                 dnv.sigy2 = -SigySd + 0.1
                 Return
@@ -424,7 +425,7 @@ Partial Public Module mcalcDnvPS
                 ' consider non axial fixity av edge stressx on plate
                 If sp3 / t > 120 Then F1 = 0.0 Else F1 = 1 - sp3 / 120 / t
 
-                Cy3 = (-SigySd / sigyR3) ^ 2 - F1 * (-SigxSd * -SigySd / mgb / fyp / sigyR1) 'Union constant b1
+                Cy3 = (-SigySd / sigyR3) ^ 2 - F1 * (-SigxSd * -SigySd / mgb / fyp / sigyR3) 'Union constant b1
                 If Cy3 >= 1.0 Then
                     MessageBox.Show(" Cy neg root for plate: 1 , ref eq 7.16. Decrease Sigy-stress. ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
                     Return
