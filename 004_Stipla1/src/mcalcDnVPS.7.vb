@@ -125,16 +125,19 @@ Partial Public Module mcalcDnvPS
             fac_of_s = GlobalParameter.mcs
             fac_of_p = 1 - sigxd1 / GlobalParameter.ReHd
             UF1 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then UF1 = Single.PositiveInfinity
             ax2 = "2"
             fac_of_s = GlobalParameter.mcf
             sigxd = Math.Sqrt(GlobalParameter.sigx2 ^ 2 + GlobalParameter.sigy2 ^ 2 - GlobalParameter.sigx2 * GlobalParameter.sigy2 + 3 * GlobalParameter.Tau2 ^ 2)
             fac_of_p = 1 - sigxd / GlobalParameter.ReHd
             UF2 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then UF2 = Single.PositiveInfinity
             ax2 = "3"
             fac_of_s = GlobalParameter.mcs
             sigxd2 = Math.Sqrt(GlobalParameter.sigx3 ^ 2 + GlobalParameter.sigy3 ^ 2 - GlobalParameter.sigx3 * GlobalParameter.sigy3 + 3 * GlobalParameter.Tau3 ^ 2)
             fac_of_p = 1 - sigxd2 / GlobalParameter.ReHd
             UF3 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then UF3 = Single.PositiveInfinity
 
             ' Point 2 starts as the candidate and divides by wep_yield, while points 1 and 3
             ' divide by wep_yield1. The ranking compares the required moduli Z before dividing by
@@ -164,16 +167,19 @@ Partial Public Module mcalcDnvPS
             sigmadd = Math.Abs(GlobalParameter.sigx1)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
             UF1 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then UF1 = Single.PositiveInfinity
             abx = "2"
             fac_of_s = GlobalParameter.mcf
             sigmadd = Math.Abs(GlobalParameter.sigx2)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
             UF2 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then UF2 = Single.PositiveInfinity
             abx = "3"
             fac_of_s = GlobalParameter.mcs
             sigmadd = Math.Abs(GlobalParameter.sigx3)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
             UF3 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then UF3 = Single.PositiveInfinity
 
             ' Same ranking as on the plate side, using wes_yield for point 2 and wes_yield1 for
             ' points 1 and 3.
@@ -201,6 +207,7 @@ Partial Public Module mcalcDnvPS
             fac_of_s = GlobalParameter.msf
             fac_of_p = 1 - sigmad / GlobalParameter.ReHd
             zpmax = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then zpmax = Single.PositiveInfinity
             GlobalParameter.ufzp = zpmax / GlobalParameter.wep_yield
 
             abx = "2"
@@ -208,6 +215,7 @@ Partial Public Module mcalcDnvPS
             sigmadd = Math.Abs(GlobalParameter.sigx2)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
             zsmax = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
+            If fac_of_p <= 0 Then zsmax = Single.PositiveInfinity
             GlobalParameter.ufzs = zsmax / GlobalParameter.wes_yield
 
         End If
