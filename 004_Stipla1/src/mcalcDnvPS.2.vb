@@ -294,7 +294,7 @@ Partial Public Module mcalcDnvPS
         profrecord.Value = Format(GlobalParameter.ufp2, "#0.000")
         profrecord.Unit = ""
         profrecord.Font = 0
-        profrecord.Comment = "Eq 6.40 plate 1 "
+        profrecord.Comment = "Eq 6.40 plate 2 "
         dnv.resDetail1.Add(profrecord)
 
         ' ufpdet is a separate GlobalParameter field, so this row is not worked out here from the
@@ -660,14 +660,16 @@ Partial Public Module mcalcDnvPS
                 GlobalParameter.stez = GlobalParameter.sth / 2
                 GlobalParameter.stiy = prof.Iy
             ' Case 8 ignores prof and builds the section from the 08 fields, with two sides
-            ' inclined by stc over sth. h1 and sttf are read here but not assigned in this case,
-            ' so they carry whatever an earlier assignment left.
+            ' inclined by stc over sth. h1 and sttf are derived here from sth and sttw before
+            ' they are read.
             Case 8
                 GlobalParameter.sth = GlobalParameter.sth08
                 GlobalParameter.stb = GlobalParameter.stb08
                 GlobalParameter.stc = GlobalParameter.sta08
                 GlobalParameter.sttw = GlobalParameter.sttw08
                 GlobalParameter.sthw = GlobalParameter.sth - GlobalParameter.sttw
+                GlobalParameter.sttf = GlobalParameter.sttw
+                GlobalParameter.h1 = GlobalParameter.sth - GlobalParameter.sttw
                 ' With the defaults stc 50 and sth 200, beta2 = atan(0.25), about 0.245 rad with a
                 ' cosine of about 0.970. Each inclined side is longer than its vertical height by
                 ' a factor of 1/cos(beta2).
