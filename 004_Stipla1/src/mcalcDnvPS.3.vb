@@ -108,7 +108,7 @@ Partial Public Module mcalcDnvPS
         c = 5.0 * GlobalParameter.E * (GlobalParameter.t / GlobalParameter.sp1) ^ 2
         ' Interaction exponent; there is no guard here, unlike the sp2 pass.
         k = 2.0 - GlobalParameter.sp1 / GlobalParameter.l
-        x = Pow(sigx / a, k) + Pow(sigy / b, k) + Pow(Abs(GlobalParameter.TauSd) / c, k)
+        x = Pow(Max(0.0F, sigx) / a, k) + Pow(Max(0.0F, sigy) / b, k) + Pow(Abs(GlobalParameter.TauSd) / c, k)
         ' If alpha is zero, lamda keeps its earlier value (zero on the first pass), so fep becomes
         ' fyp and ufp1 becomes 0.
         If alpha <> 0 Then
@@ -169,7 +169,7 @@ Partial Public Module mcalcDnvPS
         k = CSng(2.0 - GlobalParameter.sp2 / GlobalParameter.l)
         ' The clamp keeps the exponent positive when sp2 ≥ 2*l, so 1/k stays finite.
         If k <= 0 Then k = 0.01
-        x = CSng(Pow(sigx / a, k) + Pow(sigy / b, k) + Pow(Abs(GlobalParameter.TauSd) / c, k))
+        x = CSng(Pow(Max(0.0F, sigx) / a, k) + Pow(Max(0.0F, sigy) / b, k) + Pow(Abs(GlobalParameter.TauSd) / c, k))
         If alpha <> 0 Then
             lamda = CSng(GlobalParameter.fyp / alpha * Pow(x, 1 / k))
         End If
@@ -192,12 +192,12 @@ Partial Public Module mcalcDnvPS
         ' cs grows with the fourth root of cpl*stis^3 and falls with l^2.
         cs = CSng(36.0 * GlobalParameter.E / GlobalParameter.sm / GlobalParameter.t / Pow(GlobalParameter.l, 2.0) * Pow(cpl * Pow(GlobalParameter.stis, 3.0), 0.25))
         GlobalParameter.taurds = CSng(cs / GlobalParameter.gm)
-        ' taurd ends as the smallest of taurdy, taucrl and cs, in that comparison order.
+        ' taurd ends as the smallest of taurdy, taurdl and taurds, in that comparison order.
         GlobalParameter.taurd = GlobalParameter.taurdy
-        If GlobalParameter.taurd > GlobalParameter.taucrl Then GlobalParameter.taurd = GlobalParameter.taucrl
-        If GlobalParameter.taurd > cs Then GlobalParameter.taurd = cs
-        ' The reported utilisation divides the signed TauSd by taurdy alone, not by taurd.
-        GlobalParameter.uf = GlobalParameter.TauSd / GlobalParameter.taurdy
+        If GlobalParameter.taurd > GlobalParameter.taurdl Then GlobalParameter.taurd = GlobalParameter.taurdl
+        If GlobalParameter.taurd > GlobalParameter.taurds Then GlobalParameter.taurd = GlobalParameter.taurds
+        ' The reported utilisation divides the magnitude of TauSd by taurdy alone, not by taurd.
+        GlobalParameter.uf = Abs(GlobalParameter.TauSd) / GlobalParameter.taurdy
         ' The shear lines are always written, unlike the buckling lines, which depend on ufpb1.
         GlobalStipla.ResPS.RP_PlShear(0) = "PL: Shear - UF = TauSd/TauRdy = "
         GlobalStipla.ResPS.RP_PlShear(1) = Format(GlobalParameter.TauSd, "0.0") + "/" + Format(GlobalParameter.taurdy, "#0.0") + " = "
