@@ -224,7 +224,7 @@ Partial Public Module mcalcDnvPS
         If lamdapl > 0.2 Then
             fkp = fyEff * (umformulieren - Math.Sqrt(umformulieren ^ 2 - 4 * lamdapl ^ 2)) / 2 / lamdapl ^ 2
         Else
-            fkp = fyp
+            fkp = fyEff
         End If
 
         ' ldag depends on the end condition and scales both c01 and c02.
