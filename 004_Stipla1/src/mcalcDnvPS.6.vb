@@ -170,8 +170,8 @@ Partial Public Module mcalcDnvPS
         wes1 = wes
         ae1 = ae
 
-        ' This uses width sm, but the neutral axis zp comes from the se section.
-        iy_stiff = sm * t * t * t / 12 + stiy + sta * ((stez + t / 2 - zp) ^ 2) + sm * t * (zp ^ 2)
+        ' This uses width sm with the neutral axis zpp of the sm section.
+        iy_stiff = sm * t * t * t / 12 + stiy + sta * ((stez + t / 2 - zpp) ^ 2) + sm * t * (zpp ^ 2)
         'Shear check neglcting intermetiate stiffeners (l0 = 0 , kp = 0 - EC3 1993-1-5 Art 4.5.4)
 
         vrd = staw * fys / Math.Sqrt(3) / gm / 1000
