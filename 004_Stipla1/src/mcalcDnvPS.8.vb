@@ -262,8 +262,7 @@ Partial Public Module mcalcDnvPS
             Dim ires As String
             'von mises stress with uf
             re1s1d = CType(Math.Sqrt(Math.Pow(GlobalParameter.sigx1, 2) + Math.Pow(GlobalParameter.sigy1, 2) - GlobalParameter.sigx1 * GlobalParameter.sigy1 + 3 * Math.Pow(GlobalParameter.Tau1, 2)), Single)
-            ' s1s2d combines sigx2 with sigy1 and Tau1, and it feeds the U1 factor of the s2
-            ' thickness check below.
+            ' s1s2d combines sigx2 with sigy1 and Tau1.
             s1s2d = CType(Math.Sqrt(Math.Pow(GlobalParameter.sigx2, 2) + Math.Pow(GlobalParameter.sigy1, 2) - GlobalParameter.sigx2 * GlobalParameter.sigy1 + 3 * Math.Pow(GlobalParameter.Tau1, 2)), Single)
             re2s1d = CType(Math.Sqrt(Math.Pow(GlobalParameter.sigx1, 2) + Math.Pow(GlobalParameter.sigy3, 2) - GlobalParameter.sigx1 * GlobalParameter.sigy3 + 3 * Math.Pow(GlobalParameter.Tau1, 2)), Single)
             re2s2d = CType(Math.Sqrt(Math.Pow(GlobalParameter.sigx2, 2) + Math.Pow(GlobalParameter.sigy3, 2) - GlobalParameter.sigx2 * GlobalParameter.sigy3 + 3 * Math.Pow(GlobalParameter.Tau1, 2)), Single)
@@ -302,8 +301,8 @@ Partial Public Module mcalcDnvPS
             ' 1, s1 = 600, psd = 0.2, factor 1, ReHd = 355 and asigma = 100 give U1 = 0.934 and
             ' sqrt(200/331.5) = 0.777. That makes vmpa ≈ 7.36, so t = 12 gives uft ≈ 0.61.
             vmpa = CType(0.0158 * ResfWTemp * GlobalParameter.s1 * Math.Sqrt(1000 * Math.Abs(GlobalParameter.psd) / (ResSigRED1Temp * ResU1Temp * GlobalParameter.ReHd)), Single)
-            ' The s2 result below overwrites uft, so uft ends holding the s2 ratio whichever row
-            ' is reported.
+            ' The s2 result below overwrites uft, and the selection at the end stores the ratio
+            ' of the reported row.
             GlobalParameter.uft = vmpa / GlobalParameter.t
             vResUFAComp1(0) = "Point: " & ires & ":  Sigjd = "
             DisplayMessage = Format(asigma, "0.0") & " MPa  UF = tmin/t = "
@@ -325,7 +324,7 @@ Partial Public Module mcalcDnvPS
             ResfWTemp = 1.2 - GlobalParameter.s2 / (2.1 * GlobalParameter.l)
             If ResfWTemp > 1 Then ResfWTemp = 1
             If ResfWTemp < 0.72 Then ResfWTemp = 0.72
-            ResU1Temp = 1.3 * (1 - s1s2d / GlobalParameter.ReHd)
+            ResU1Temp = 1.3 * (1 - asigma / GlobalParameter.ReHd)
             vmpa2 = CType(0.0158 * ResfWTemp * GlobalParameter.s2 * Math.Sqrt(1000 * Math.Abs(GlobalParameter.psd) / (ResSigRED1Temp * ResU1Temp * GlobalParameter.ReHd)), Single)
             GlobalParameter.uft = vmpa2 / GlobalParameter.t
             vResUFAComp2(0) = "Point: " & ires & ":  Sigjd = "
@@ -341,6 +340,7 @@ Partial Public Module mcalcDnvPS
             ' array with at least five entries.
             If GlobalParameter.psd = 0 Then
                 tmin = CType(107.1 / Math.Sqrt(GlobalParameter.ReH), Single)
+                GlobalParameter.uft = tmin / GlobalParameter.t
                 GlobalStipla.ResPS.OS_PlThick(0) = "Primary structure: UF = tmin/t = "
                 GlobalStipla.ResPS.OS_PlThick(1) = Format(tmin, "0.00") & "/" & Format(GlobalParameter.t, "0.00") & " = "
                 GlobalStipla.ResPS.OS_PlThick(2) = Format(tmin / GlobalParameter.t, "0.00")
@@ -349,6 +349,7 @@ Partial Public Module mcalcDnvPS
             Else
                 ' The side needing the larger thickness is reported. On a tie the s2 row is used.
                 If vmpa > vmpa2 Then
+                    GlobalParameter.uft = vmpa / GlobalParameter.t
                     GlobalStipla.ResPS.OS_PlThick = vResUFAComp1
                 Else
                     GlobalStipla.ResPS.OS_PlThick = vResUFAComp2
