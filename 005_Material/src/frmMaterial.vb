@@ -107,8 +107,10 @@ Public Class frmMaterial
         Dim MyDraw As DrawMaterial
         MyDraw = New DrawMaterial(newBMP, GlobalWritePrint.FontSize, newGraphic)
         MyDraw.DrawMaterialSteel()
+        Dim oldImage As Image = pic1.Image
         pic1.Image = Nothing
         pic1.Image = newBMP
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         newGraphic.Dispose()
     End Sub
 
@@ -450,7 +452,7 @@ Public Class frmMaterial
     End Sub
 
     Private Sub frmMaterial_Closed(sender As Object, e As EventArgs) Handles Me.Closed
-
+        RemoveHandler SystemEvents.UserPreferenceChanged, AddressOf SystemEvents_userpreferencechangeseventhandler
     End Sub
 
     Private Sub frmMaterial_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
