@@ -49,10 +49,10 @@ Public Module GlobalSetupStipla
     Public Sub SaveSetupStipla()
         Dim Filename As String = Main.ProgramDatafolder & "SetupStipla.dat"
         Try
-            Dim stream1 As New FileStream(Filename, FileMode.Create)
-            Dim binary1 As BinaryFormatter = New BinaryFormatter()
-            binary1.Serialize(stream1, SetupStipla)
-            stream1.Close()
+            Using stream1 As New FileStream(Filename, FileMode.Create)
+                Dim binary1 As BinaryFormatter = New BinaryFormatter()
+                binary1.Serialize(stream1, SetupStipla)
+            End Using
         Catch ex As Exception
             MessageBox.Show(" Error in " & Filename & " ", Main.ProgName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
         End Try
@@ -65,10 +65,10 @@ Public Module GlobalSetupStipla
             Exit Sub
         End If
         Try
-            Dim stream1 As New FileStream(Filename, FileMode.Open)
-            Dim binary1 As BinaryFormatter = New BinaryFormatter()
-            SetupStipla = CType(binary1.Deserialize(stream1), sSetupStipla)
-            stream1.Close()
+            Using stream1 As New FileStream(Filename, FileMode.Open)
+                Dim binary1 As BinaryFormatter = New BinaryFormatter()
+                SetupStipla = CType(binary1.Deserialize(stream1), sSetupStipla)
+            End Using
         Catch ex As Exception
             StartSetupStipla()
         End Try
