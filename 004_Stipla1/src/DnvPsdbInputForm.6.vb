@@ -143,6 +143,7 @@ Partial Public Class DnvPsdbInputForm
         Dim frmSetting = New frmSetupStipla()
 
         dlgReturn = frmSetting.ShowDialog() ' Open dialog
+        frmSetting.Dispose()
 
         If dlgReturn = DialogResult.OK Then
             ' ResultsOK is cleared before the inputs are rewritten and recalculated with the
