@@ -118,7 +118,11 @@ Public Class frmMain
 
     Private Sub mnuMaterial_Click(sender As Object, e As EventArgs) Handles mnuMaterial.Click
         GlobalMaterial.MatSteelBu = GlobalMaterial.MatSteel
-        If New Material.frmMaterial().ShowDialog(Me) = DialogResult.OK Then
+        Dim result As DialogResult
+        Using frm As New Material.frmMaterial()
+            result = frm.ShowDialog(Me)
+        End Using
+        If result = DialogResult.OK Then
             Select Case GlobalMain.Main.respProgram
                 Case GlobalStipla.enumProgram.Dnv : GlobalStipla.dnvP1.Mat = GlobalMaterial.MatSteel
                 Case GlobalStipla.enumProgram.DnvP2 : GlobalStipla.dnvP2.Mat = GlobalMaterial.MatSteel
@@ -133,7 +137,11 @@ Public Class frmMain
 
     Private Sub mnuSetup_Click(sender As Object, e As EventArgs) Handles mnuSetup.Click
         GlobalSetupStipla.SetupStiplaBU = GlobalSetupStipla.SetupStipla
-        If New Setting.frmSetupStipla().ShowDialog(Me) = DialogResult.Cancel Then
+        Dim result As DialogResult
+        Using frm As New Setting.frmSetupStipla()
+            result = frm.ShowDialog(Me)
+        End Using
+        If result = DialogResult.Cancel Then
             GlobalSetupStipla.SetupStipla = GlobalSetupStipla.SetupStiplaBU
         End If
         ShowCheck(GlobalMain.Main.respProgram)
