@@ -134,6 +134,8 @@ Public Class DatabaseTests
         Assert.Equal({"Input >= 50"}, messages)
         Assert.Equal(2, g.CurrentCell.ColumnIndex)
         Assert.Equal(3000.0F, GlobalStipla.dnvPSDBList(0).l)
+        Assert.Equal({"Please enter a valid number."}, WithDialogs(Sub() EnterCell(g, 0, 2, "abc")))
+        Assert.Equal(2, g.CurrentCell.ColumnIndex)
         g.EditingControl.Text = "2000"
         g.CurrentCell = g.Rows(0).Cells(3)
         ' s1 may not exceed the length just entered

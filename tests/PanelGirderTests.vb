@@ -50,6 +50,23 @@ Public Class PanelGirderTests
     End Sub
 
     <Fact>
+    Public Sub PanelGivesFiguresForTransverseTensionAndFailsAStressAboveYield()
+        Dim ps = CType(OpenCheck(GlobalStipla.enumProgram.DnvPS), Stipla1.frmDnvPS)
+        For Each box In {ps.txt43, ps.txt44, ps.txt45}
+            Enter(box, "50")
+        Next
+        ' the plate buckling rows of both plates (Eq 6.40 to 6.43) take the tension as zero
+        Dim plate = GlobalStipla.dnvPS.resDetail1.Where(Function(r) r.Comment IsNot Nothing AndAlso r.Comment.StartsWith("Eq 6.4") AndAlso r.Comment.Contains("plate")).ToList()
+        Assert.NotEmpty(plate)
+        Assert.All(plate, Sub(r) Assert.NotEqual("NaN", r.Value))
+        Enter(ps.txt49, "0.1")
+        For Each box In {ps.txt40, ps.txt41, ps.txt42}
+            Enter(box, "-400")
+        Next
+        Assert.True(CSng(GlobalStipla.ResPS.OS_StZp1(2)) > 1, GlobalStipla.ResPS.OS_StZp1(2))
+    End Sub
+
+    <Fact>
     Public Sub PanelInputsEachChangeTheResults()
         Dim ps = CType(OpenCheck(GlobalStipla.enumProgram.DnvPS), Stipla1.frmDnvPS)
         ps.chkStress.Checked = True
@@ -72,9 +89,12 @@ Public Class PanelGirderTests
     <Fact>
     Public Sub PanelRefusesLgBelowTheSpacingsAndALengthBelowFifty()
         Dim ps = CType(OpenCheck(GlobalStipla.enumProgram.DnvPS), Stipla1.frmDnvPS)
+        Dim before = Results(GlobalStipla.enumProgram.DnvPS)
         Assert.Equal({"Input >= s1+s2"}, WithDialogs(Sub() Enter(ps.txt14, "1000")))
         Assert.Equal(1400.0F, GlobalStipla.dnvPS.lg)
         Assert.Equal("1400", ps.txt14.Text)
+        ' the results follow the length put in its place
+        Assert.NotEqual(before, Results(GlobalStipla.enumProgram.DnvPS))
         Assert.Equal({"Input >= 50"}, WithDialogs(Sub() Enter(ps.txt10, "40")))
         Assert.Equal(3000.0F, GlobalStipla.dnvPS.l)
     End Sub
@@ -208,8 +228,10 @@ Public Class PanelGirderTests
         g.chkPoint2.Checked = True
         Assert.True(GlobalStipla.dnvG.respPoint2)
         Assert.NotEqual(last, Results(GlobalStipla.enumProgram.DnvG))
+        last = Results(GlobalStipla.enumProgram.DnvG)
         g.chkContStiff.Checked = False
         Assert.False(GlobalStipla.dnvG.respContstiff)
+        Assert.NotEqual(last, Results(GlobalStipla.enumProgram.DnvG))
         ' lt = 0 takes the recommended tripping length of the calculation
         g.chkLgt0.Checked = True
         Assert.Equal(GlobalParameter.lgto, GlobalStipla.dnvG.lt)

@@ -24,6 +24,26 @@ Public Class PlateTests
     End Sub
 
     <Fact>
+    Public Sub PlateP1BucklingTakesTheSizeOfTheShearAndThePressure()
+        Dim p1 = CType(OpenCheck(GlobalStipla.enumProgram.Dnv), Stipla1.frmDnvP1)
+        For Each box In {p1.txt20, p1.txt21, p1.txt22, p1.txt23, p1.txt25, p1.txt26}
+            Enter(box, "0")
+        Next
+        Enter(p1.txt24, "50")
+        Dim positive = GlobalStipla.dnvP1.resBuckling(2)
+        Enter(p1.txt24, "-50")
+        Assert.Equal(positive, GlobalStipla.dnvP1.resBuckling(2))
+        ' transverse compression alone: a lateral pressure lowers the resistance
+        Enter(p1.txt24, "0")
+        Enter(p1.txt22, "-100")
+        Enter(p1.txt23, "-100")
+        Dim without = String.Join("", GlobalStipla.dnvP1.resBuckling)
+        Enter(p1.txt25, "5")
+        Enter(p1.txt26, "5")
+        Assert.NotEqual(without, String.Join("", GlobalStipla.dnvP1.resBuckling))
+    End Sub
+
+    <Fact>
     Public Sub PlateP1RefusesALengthBelowFifty()
         Dim p1 = CType(OpenCheck(GlobalStipla.enumProgram.Dnv), Stipla1.frmDnvP1)
         Dim messages = WithDialogs(Sub() Enter(p1.txt10, "40"))

@@ -134,6 +134,9 @@ Public Class ProfileTests
         Dim pic = Form.Pic1.Image
         Assert.Equal(Form.Pic1.Size, pic.Size)
         Assert.True(Inked(pic, New Rectangle(pic.Width \ 3, pic.Height \ 3, pic.Width \ 3, pic.Height \ 3)) > 0)
+        ' a hollow section's torsion constant in mm4 as its other inertias
+        Pick(Form, Form.treeRHSprof, "SHSh", "SHSh 200x200x10")
+        Assert.Equal("7.031E+7 mm4", Form.lvwProfProp.Items.Cast(Of ListViewItem).Single(Function(i) i.Text.Trim() = "Ix =").SubItems(1).Text)
     End Sub
 
     <Fact>
