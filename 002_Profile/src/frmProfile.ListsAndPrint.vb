@@ -326,7 +326,7 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
     End Sub
 
 
-    Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pic1.Click
+    Private Sub Pic1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pic1.Click
 
 
         ' Preview renders through the same PrintDocument1 PrintPage handler as real printing.
@@ -663,15 +663,15 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
 
     End Sub
 
-    Private Sub lvwDim_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwProf100Dim.SelectedIndexChanged
+    Private Sub lvwProf100Dim_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwProf100Dim.SelectedIndexChanged
 
     End Sub
 
-    Private Sub lvwDim_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lvwProf100Dim.ItemCheck
+    Private Sub lvwProf100Dim_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lvwProf100Dim.ItemCheck
 
     End Sub
 
-    Private Sub lvwDim_CausesValidationChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwProf100Dim.CausesValidationChanged
+    Private Sub lvwProf100Dim_CausesValidationChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwProf100Dim.CausesValidationChanged
 
     End Sub
 
@@ -682,7 +682,7 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
     ''' <summary>
     ''' Stripes odd rows in Gainsboro while the default drawing does the rest.
     ''' </summary>
-    Private Sub lvwProfList_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lvwProfCap.DrawItem
+    Private Sub lvwProfCap_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lvwProfCap.DrawItem
         e.DrawDefault = True
         ' Draw the default background
         e.DrawDefault = True

@@ -66,7 +66,7 @@ End Sub
         
     End Sub
 
-    Private Sub treeTubeProf_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles treeBFProf.NodeMouseClick
+    Private Sub treeBFProf_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles treeBFProf.NodeMouseClick
 
     End Sub
 

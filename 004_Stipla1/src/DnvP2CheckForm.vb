@@ -134,11 +134,11 @@ Public Class DnvP2CheckForm
         FykBox.Text = Format(GlobalStipla.dnvP2.Mat.fyk, "#0")
     End Sub
 
-    Private Sub txt10_TextChanged(sender As Object, e As EventArgs) Handles SpacingBox.TextChanged
+    Private Sub SpacingBox_TextChanged(sender As Object, e As EventArgs) Handles SpacingBox.TextChanged
 
     End Sub
 
-    Private Sub txt10_Validated(sender As Object, e As EventArgs) Handles SpacingBox.Validated
+    Private Sub SpacingBox_Validated(sender As Object, e As EventArgs) Handles SpacingBox.Validated
 
         ' test if cell contains a number
         Dim tb As TextBox
@@ -181,11 +181,11 @@ Public Class DnvP2CheckForm
 
     End Sub
 
-    Private Sub txt11_TextChanged(sender As Object, e As EventArgs) Handles ThicknessBox.TextChanged
+    Private Sub ThicknessBox_TextChanged(sender As Object, e As EventArgs) Handles ThicknessBox.TextChanged
 
     End Sub
 
-    Private Sub txt11_Validated(sender As Object, e As EventArgs) Handles ThicknessBox.Validated
+    Private Sub ThicknessBox_Validated(sender As Object, e As EventArgs) Handles ThicknessBox.Validated
 
         ' test if cell contains a number
         Dim tb As TextBox
@@ -221,11 +221,11 @@ Public Class DnvP2CheckForm
 
     End Sub
 
-    Private Sub txt20_TextChanged(sender As Object, e As EventArgs) Handles SigxABox.TextChanged
+    Private Sub SigxABox_TextChanged(sender As Object, e As EventArgs) Handles SigxABox.TextChanged
 
     End Sub
 
-    Private Sub txt20_Validated(sender As Object, e As EventArgs) Handles SigxABox.Validated
+    Private Sub SigxABox_Validated(sender As Object, e As EventArgs) Handles SigxABox.Validated
 
         ' test if cell contains a number
         Dim tb As TextBox
@@ -254,11 +254,11 @@ Public Class DnvP2CheckForm
 
     End Sub
 
-    Private Sub txt21_TextChanged(sender As Object, e As EventArgs) Handles SigxBBox.TextChanged
+    Private Sub SigxBBox_TextChanged(sender As Object, e As EventArgs) Handles SigxBBox.TextChanged
 
     End Sub
 
-    Private Sub txt21_Validated(sender As Object, e As EventArgs) Handles SigxBBox.Validated
+    Private Sub SigxBBox_Validated(sender As Object, e As EventArgs) Handles SigxBBox.Validated
 
         ' test if cell contains a number
         Dim tb As TextBox
@@ -299,7 +299,7 @@ Public Class DnvP2CheckForm
                 txtProj.Focus()
         End Select
     End Sub
-    Private Sub txt10_KeyDown(sender As Object, e As KeyEventArgs) Handles SpacingBox.KeyDown
+    Private Sub SpacingBox_KeyDown(sender As Object, e As KeyEventArgs) Handles SpacingBox.KeyDown
         Select Case e.KeyCode
 
             Case Keys.Enter, Keys.Up, Keys.Down
@@ -309,21 +309,21 @@ Public Class DnvP2CheckForm
                 ThicknessBox.Focus()
         End Select
     End Sub
-    Private Sub txt11_KeyDown(sender As Object, e As KeyEventArgs) Handles ThicknessBox.KeyDown
+    Private Sub ThicknessBox_KeyDown(sender As Object, e As KeyEventArgs) Handles ThicknessBox.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter, Keys.Up, Keys.Down
                 e.SuppressKeyPress = True
                 SpacingBox.Focus()
         End Select
     End Sub
-    Private Sub txt20_KeyDown(sender As Object, e As KeyEventArgs) Handles SigxABox.KeyDown
+    Private Sub SigxABox_KeyDown(sender As Object, e As KeyEventArgs) Handles SigxABox.KeyDown
         Select Case e.KeyCode
             Case Keys.Enter, Keys.Up, Keys.Down
                 e.SuppressKeyPress = True
                 SigxBBox.Focus()
         End Select
     End Sub
-    Private Sub txt21_KeyDown(sender As Object, e As KeyEventArgs) Handles SigxBBox.KeyDown
+    Private Sub SigxBBox_KeyDown(sender As Object, e As KeyEventArgs) Handles SigxBBox.KeyDown
         Select Case e.KeyCode
 
             Case Keys.Enter, Keys.Up, Keys.Down
@@ -380,10 +380,10 @@ Public Class DnvP2CheckForm
 
         End If
     End Sub
-    Private Sub txtfyk_TextChanged(sender As Object, e As EventArgs) Handles FykBox.TextChanged
+    Private Sub FykBox_TextChanged(sender As Object, e As EventArgs) Handles FykBox.TextChanged
     End Sub
 
-    Private Sub txtfyk_Validated(sender As Object, e As EventArgs) Handles FykBox.Validated
+    Private Sub FykBox_Validated(sender As Object, e As EventArgs) Handles FykBox.Validated
         Dim tb As TextBox
         ' The box is taken from sender rather than by name, because this handler is attached to
         ' FykBox.
@@ -421,10 +421,10 @@ Public Class DnvP2CheckForm
         UpdateCalc()
 
     End Sub
-    Private Sub txtfyk_MarginChanged(sender As Object, e As EventArgs) Handles FykBox.MarginChanged
+    Private Sub FykBox_MarginChanged(sender As Object, e As EventArgs) Handles FykBox.MarginChanged
 
     End Sub
-    Private Sub txtfyk_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FykBox.KeyPress
+    Private Sub FykBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles FykBox.KeyPress
     End Sub
     Private Sub txtEk_KeyDown(sender As Object, e As KeyEventArgs)
 
@@ -443,7 +443,7 @@ Public Class DnvP2CheckForm
     End Sub
 
 
-    Private Sub txtfyk_KeyDown(sender As Object, e As KeyEventArgs) Handles FykBox.KeyDown
+    Private Sub FykBox_KeyDown(sender As Object, e As KeyEventArgs) Handles FykBox.KeyDown
 
         Dim row As Integer
         row = CInt(CType(sender, TextBox).Tag)

@@ -416,7 +416,7 @@ Partial Public Class DnvPsdbInputForm
 
 	End Sub
 
-	Private Sub txtfyk_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YieldStrengthBox.TextChanged
+	Private Sub YieldStrengthBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YieldStrengthBox.TextChanged
 
 
 	End Sub
@@ -425,14 +425,14 @@ Partial Public Class DnvPsdbInputForm
 
 	End Sub
 
-	Private Sub cboMat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaterialCombo.SelectedIndexChanged
+	Private Sub MaterialCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaterialCombo.SelectedIndexChanged
 	End Sub
 
 	''' <summary>
 	''' Runs after the yield strength box loses focus. The text is parsed, and only a value of 50 or
 	''' more is stored in Userfyk.
 	''' </summary>
-	Private Sub txtfyk_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles YieldStrengthBox.Validated
+	Private Sub YieldStrengthBox_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles YieldStrengthBox.Validated
 		Dim aBox As TextBox = DirectCast(sender, TextBox)
 		Dim a As Single
 		Try
@@ -476,7 +476,7 @@ Partial Public Class DnvPsdbInputForm
 	''' MatSteelData. Only a standard name containing "User" enables free entry of the yield
 	''' strength.
 	''' </summary>
-	Private Sub cboMat_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaterialCombo.SelectionChangeCommitted
+	Private Sub MaterialCombo_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaterialCombo.SelectionChangeCommitted
 
 		dnvPSDB.Mat.MatData = MatSteelData(CType(MaterialCombo.SelectedValue, String))
 		If dnvPSDB.Mat.MatData.NameStandard.Contains("User") Then

@@ -1680,7 +1680,7 @@ Public Class frmDnvG
 
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles rbtSimp.CheckedChanged
+    Private Sub rbtSimp_CheckedChanged(sender As Object, e As EventArgs) Handles rbtSimp.CheckedChanged
 
     End Sub
 

@@ -38,7 +38,7 @@ Public Class frmDnvPS
         ' because that handler does not check Initializing.
         UpdateCalc()
         WriteInput()
-        ' Hiding the button leaves Button2_Click unreachable from the form unless the button is
+        ' Hiding the button leaves btnDatabase_Click unreachable from the form unless the button is
         ' made visible elsewhere.
         btnDatabase.Visible = False
         Initializing = False
@@ -268,7 +268,7 @@ Public Class frmDnvPS
 
     End Sub
 
-    Private Sub txt12_TextChanged(sender As Object, e As EventArgs) Handles txt13.TextChanged
+    Private Sub txt13_TextChanged(sender As Object, e As EventArgs) Handles txt13.TextChanged
 
     End Sub
 
@@ -698,7 +698,7 @@ Public Class frmDnvPS
         End With
     End Sub
 
-    Private Sub txt47_TextChanged(sender As Object, e As EventArgs) Handles txt44.TextChanged
+    Private Sub txt44_TextChanged(sender As Object, e As EventArgs) Handles txt44.TextChanged
 
     End Sub
 
@@ -721,7 +721,7 @@ Public Class frmDnvPS
         End With
     End Sub
 
-    Private Sub txt48_TextChanged(sender As Object, e As EventArgs) Handles txt45.TextChanged
+    Private Sub txt45_TextChanged(sender As Object, e As EventArgs) Handles txt45.TextChanged
 
     End Sub
 
@@ -745,7 +745,7 @@ Public Class frmDnvPS
         End With
     End Sub
 
-    Private Sub txt49_TextChanged(sender As Object, e As EventArgs) Handles txt46.TextChanged
+    Private Sub txt46_TextChanged(sender As Object, e As EventArgs) Handles txt46.TextChanged
 
     End Sub
 
@@ -770,7 +770,7 @@ Public Class frmDnvPS
     End Sub
 
 
-    Private Sub txt50_TextChanged(sender As Object, e As EventArgs) Handles txt47.TextChanged
+    Private Sub txt47_TextChanged(sender As Object, e As EventArgs) Handles txt47.TextChanged
 
     End Sub
 
@@ -795,7 +795,7 @@ Public Class frmDnvPS
         End With
     End Sub
 
-    Private Sub txt51_TextChanged(sender As Object, e As EventArgs) Handles txt48.TextChanged
+    Private Sub txt48_TextChanged(sender As Object, e As EventArgs) Handles txt48.TextChanged
 
     End Sub
 
@@ -824,7 +824,7 @@ Public Class frmDnvPS
 
     End Sub
 
-    Private Sub txt52_TextChanged(sender As Object, e As EventArgs) Handles txt49.TextChanged
+    Private Sub txt49_TextChanged(sender As Object, e As EventArgs) Handles txt49.TextChanged
 
     End Sub
 
@@ -1093,7 +1093,7 @@ Public Class frmDnvPS
 
     End Sub
 
-    Private Sub chkOpt_CheckedChanged(sender As Object, e As EventArgs) Handles chkOptZ.CheckedChanged
+    Private Sub chkOptZ_CheckedChanged(sender As Object, e As EventArgs) Handles chkOptZ.CheckedChanged
 
     End Sub
 
@@ -1271,7 +1271,7 @@ Public Class frmDnvPS
     ''' The database dialog's result is ignored: dnvPS is recalculated and every control rewritten
     ''' whatever the user chose.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnDatabase.Click
+    Private Sub btnDatabase_Click(sender As Object, e As EventArgs) Handles btnDatabase.Click
         Using frm As New DnvPsdbInputForm
             frm.ShowDialog(Me)
         End Using

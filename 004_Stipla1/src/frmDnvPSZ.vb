@@ -20,7 +20,7 @@ Public Class frmDnvPSZ
         DrawPic()
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Pic2.Click
+    Private Sub Pic2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Pic2.Click
         'Nothing
     End Sub
 

@@ -114,7 +114,7 @@ Public Class frmDnvPSstiff
 
     End Sub
 
-    Private Sub txt20_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LkTextBox.TextChanged
+    Private Sub LkTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LkTextBox.TextChanged
     End Sub
 
     ''' <summary>
@@ -123,7 +123,7 @@ Public Class frmDnvPSstiff
     ''' rounded first, so entering 1234.6 stores 1235. That way the stored value always matches the
     ''' shown text.
     ''' </summary>
-    Private Sub txt20_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles LkTextBox.Validated
+    Private Sub LkTextBox_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles LkTextBox.Validated
         With LkTextBox
             Dim lTotal As Single
             Try
@@ -159,7 +159,7 @@ Public Class frmDnvPSstiff
     ''' <summary>
     ''' The Decimal value, with one decimal place, is narrowed to Single before it is stored in mc1.
     ''' </summary>
-    Private Sub nud21_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mc1Numeric.ValueChanged
+    Private Sub Mc1Numeric_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mc1Numeric.ValueChanged
         If Initializing Then Exit Sub
 
         Dim lTotal As Single
@@ -169,7 +169,7 @@ Public Class frmDnvPSstiff
         Call UpdateCalc()
     End Sub
 
-    Private Sub nud22_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mc2Numeric.ValueChanged
+    Private Sub Mc2Numeric_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mc2Numeric.ValueChanged
         If Initializing Then Exit Sub
 
         Dim lTotal As Single
@@ -179,7 +179,7 @@ Public Class frmDnvPSstiff
         Call UpdateCalc()
     End Sub
 
-    Private Sub nud26_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ms2Numeric.ValueChanged
+    Private Sub Ms2Numeric_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ms2Numeric.ValueChanged
         If Initializing Then Exit Sub
 
         Dim lTotal As Single
@@ -193,7 +193,7 @@ Public Class frmDnvPSstiff
 
     End Sub
 
-    Private Sub btmOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
+    Private Sub OkButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
 
     End Sub
 

@@ -632,7 +632,7 @@ Public Class frmDnvP1
         UpdateCalc()
     End Sub
 
-    Private Sub txt31_TextChanged(sender As Object, e As EventArgs) Handles txt26.TextChanged
+    Private Sub txt26_TextChanged(sender As Object, e As EventArgs) Handles txt26.TextChanged
 
     End Sub
 

@@ -24,7 +24,7 @@ Public Class frmdnvP1Table
 
     End Sub
 
-    Private Sub pic1_SizeChanged(sender As Object, e As EventArgs) Handles PictureBox1.SizeChanged
+    Private Sub PictureBox1_SizeChanged(sender As Object, e As EventArgs) Handles PictureBox1.SizeChanged
         If Initializing Then Exit Sub
         drawdnvp1Table()
     End Sub
@@ -70,7 +70,7 @@ Public Class frmdnvP1Table
         drawdnvp1Table()
     End Sub
 
-    Private Sub pic1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
 
     End Sub
 

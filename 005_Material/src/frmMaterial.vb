@@ -135,7 +135,7 @@ Public Class frmMaterial
     ''' <summary>
     ''' Setting DialogResult before closing lets a caller using ShowDialog see OK.
     ''' </summary>
-    Private Sub btn_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

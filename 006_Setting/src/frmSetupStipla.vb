@@ -193,13 +193,13 @@ Public Class frmSetupStipla
     ''' <summary>
     ''' Despite its name, this handler is wired to txtn0Basic and has no body.
     ''' </summary>
-    Private Sub txtnAllow_TextChanged(sender As Object, e As EventArgs) Handles txtn0Basic.TextChanged
+    Private Sub txtn0Basic_TextChanged(sender As Object, e As EventArgs) Handles txtn0Basic.TextChanged
 
     End Sub
     ''' <summary>
     ''' Connessioni tra diversi campi in sequenza obbligata con comando dall'alto e dal basso
     ''' </summary>
-    Private Sub n0Basic_KeyDown(sender As Object, e As KeyEventArgs) Handles txtn0Basic.KeyDown
+    Private Sub txtn0Basic_KeyDown(sender As Object, e As KeyEventArgs) Handles txtn0Basic.KeyDown
         ' Return and Down cycle focus gm → CvmLRFD → n0Basic → CvmWSD → gm, and Up goes the other
         ' way. Leaving a box this way raises its Validated handler.
         Select Case e.KeyCode
@@ -221,7 +221,7 @@ Public Class frmSetupStipla
     ''' <summary>
     ''' Empty handler wired to rbtnGirdMethod1; the method value is stored on Click instead.
     ''' </summary>
-    Private Sub rbtnGird1_CheckedChanged(sender As Object, e As EventArgs) Handles rbtnGirdMethod1.CheckedChanged
+    Private Sub rbtnGirdMethod1_CheckedChanged(sender As Object, e As EventArgs) Handles rbtnGirdMethod1.CheckedChanged
 
     End Sub
 
@@ -267,7 +267,7 @@ Public Class frmSetupStipla
         GlobalSetupStipla.SetupStipla.respGirdMethod12 = 1
     End Sub
 
-    Private Sub rbtnGird2_CheckedChanged(sender As Object, e As EventArgs) Handles rbtnGirdMethod2.CheckedChanged
+    Private Sub rbtnGirdMethod2_CheckedChanged(sender As Object, e As EventArgs) Handles rbtnGirdMethod2.CheckedChanged
 
     End Sub
     ''' <summary>
@@ -286,7 +286,7 @@ Public Class frmSetupStipla
         If chkShear.Checked = True Then GlobalSetupStipla.SetupStipla.respGirdShear = True Else GlobalSetupStipla.SetupStipla.respGirdShear = False
     End Sub
 
-    Private Sub rbtnGird1_CheckedChanged_1(sender As Object, e As EventArgs) Handles rbtnGird1.CheckedChanged
+    Private Sub rbtnGird1_CheckedChanged(sender As Object, e As EventArgs) Handles rbtnGird1.CheckedChanged
 
     End Sub
     ''' <summary>
@@ -299,7 +299,7 @@ Public Class frmSetupStipla
         rbtnGirdMethod1.Enabled = True
     End Sub
 
-    Private Sub rbtnGird2_CheckedChanged_1(sender As Object, e As EventArgs) Handles rbtnGird2.CheckedChanged
+    Private Sub rbtnGird2_CheckedChanged(sender As Object, e As EventArgs) Handles rbtnGird2.CheckedChanged
 
     End Sub
     ''' <summary>
@@ -332,7 +332,7 @@ Public Class frmSetupStipla
     ''' <summary>
     ''' Wired to txtMomred but empty; the value is checked and stored in txtMomred_Validated.
     ''' </summary>
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles txtMomred.TextChanged
+    Private Sub txtMomred_TextChanged(sender As Object, e As EventArgs) Handles txtMomred.TextChanged
 
     End Sub
 
