@@ -25,12 +25,12 @@ Partial Public Class DnvPsdbInputForm
         ' export opens in its own window.
         xlapp = CreateObject("Excel.Application")
 
-        Dim xlbok As Object
-        xlbok = xlapp.workbooks.Add
-        Dim xlark As Object
+        Dim xlWorkbook As Object
+        xlWorkbook = xlapp.workbooks.Add
+        Dim xlWorksheet As Object
         ' All later cell writes go to the workbook's first sheet, addressed with 1-based row and
         ' column numbers.
-        xlark = xlbok.worksheets(1)
+        xlWorksheet = xlWorkbook.worksheets(1)
 
         'Determine number of columns
         Dim nColumns As Integer
@@ -41,7 +41,7 @@ Partial Public Class DnvPsdbInputForm
         ' than the merged header.
         n = 15
 
-        With xlark
+        With xlWorksheet
 
             .Select()
 
@@ -247,8 +247,8 @@ Partial Public Class DnvPsdbInputForm
 
         'get rid of all excel stuff when closing
         xlapp = Nothing
-        xlbok = Nothing
-        xlark = Nothing
+        xlWorkbook = Nothing
+        xlWorksheet = Nothing
 
     End Sub
 

@@ -213,26 +213,26 @@ Partial Public Class DnvPsdbInputForm
         ' As in WriteDataGridView: the text of an edit still open belongs to the rows replaced.
         dgvInput.CancelEdit()
         dgvInput.Rows.Clear()
-        Dim InpStipls As GlobalStipla.sStipla
+        Dim psdbEntry As GlobalStipla.sStipla
 
         For i As Int32 = 0 To GlobalStipla.dnvPSDBList.Count - 1
-            InpStipls = GlobalStipla.dnvPSDBList(i)
+            psdbEntry = GlobalStipla.dnvPSDBList(i)
             dgvInput.Rows.Add()
-            dgvInput.Rows(i).Cells(0).Value = InpStipls.id
-            dgvInput.Rows(i).Cells(1).Value = InpStipls.profPSDB.Name
-            dgvInput.Rows(i).Cells(2).Value = Format(InpStipls.l, "#0")
-            dgvInput.Rows(i).Cells(3).Value = Format(InpStipls.s1, "#0")
-            dgvInput.Rows(i).Cells(4).Value = Format(InpStipls.s2, "#0")
-            dgvInput.Rows(i).Cells(5).Value = Format(InpStipls.t, "#0.0")
-            dgvInput.Rows(i).Cells(6).Value = Format(InpStipls.lg, "#0")
-            dgvInput.Rows(i).Cells(7).Value = Format(InpStipls.lt, "#0")
-            dgvInput.Rows(i).Cells(8).Value = Format(InpStipls.lk, "#0")
-            dgvInput.Rows(i).Cells(9).Value = Format(InpStipls.mc1, "#0.0")
-            dgvInput.Rows(i).Cells(10).Value = Format(InpStipls.mc2, "#0.0")
-            dgvInput.Rows(i).Cells(11).Value = Format(InpStipls.sigx2, "#0")
-            dgvInput.Rows(i).Cells(12).Value = Format(InpStipls.sigy2, "#0")
-            dgvInput.Rows(i).Cells(13).Value = Format(InpStipls.tau2, "#0")
-            dgvInput.Rows(i).Cells(14).Value = Format(InpStipls.p2, "#0.000")
+            dgvInput.Rows(i).Cells(0).Value = psdbEntry.id
+            dgvInput.Rows(i).Cells(1).Value = psdbEntry.profPSDB.Name
+            dgvInput.Rows(i).Cells(2).Value = Format(psdbEntry.l, "#0")
+            dgvInput.Rows(i).Cells(3).Value = Format(psdbEntry.s1, "#0")
+            dgvInput.Rows(i).Cells(4).Value = Format(psdbEntry.s2, "#0")
+            dgvInput.Rows(i).Cells(5).Value = Format(psdbEntry.t, "#0.0")
+            dgvInput.Rows(i).Cells(6).Value = Format(psdbEntry.lg, "#0")
+            dgvInput.Rows(i).Cells(7).Value = Format(psdbEntry.lt, "#0")
+            dgvInput.Rows(i).Cells(8).Value = Format(psdbEntry.lk, "#0")
+            dgvInput.Rows(i).Cells(9).Value = Format(psdbEntry.mc1, "#0.0")
+            dgvInput.Rows(i).Cells(10).Value = Format(psdbEntry.mc2, "#0.0")
+            dgvInput.Rows(i).Cells(11).Value = Format(psdbEntry.sigx2, "#0")
+            dgvInput.Rows(i).Cells(12).Value = Format(psdbEntry.sigy2, "#0")
+            dgvInput.Rows(i).Cells(13).Value = Format(psdbEntry.tau2, "#0")
+            dgvInput.Rows(i).Cells(14).Value = Format(psdbEntry.p2, "#0.000")
         Next
         ' The cell already in edit (Mono starts it on the first row added) shows the values written.
         dgvInput.RefreshEdit()

@@ -146,17 +146,17 @@ Partial Public Module GirderCalculator
             za = k * 0.001 + 0.001
 
             uf1sk = Nysd / nksrd1 - 2 * Nysd / nrd1 + (m1min + Nysd * za) / mst1rd / (1 - Nysd / ne) + myy
-            Dim efrt2 As New DnvGraphPoint
-            efrt2.x = k : efrt2.y = uf1sk : uf_1s.Add(efrt2)
+            Dim pnt As New DnvGraphPoint
+            pnt.x = k : pnt.y = uf1sk : uf_1s.Add(pnt)
 
             uf1pk = Nysd / nkprd1 + (m1min + Nysd * za) / mp1rd / (1 - Nysd / ne) + myy
-            efrt2.y = uf1pk : uf_1p.Add(efrt2)
+            pnt.y = uf1pk : uf_1p.Add(pnt)
 
             uf2sk = Nysd / nksrd + (m2min - Nysd * za) / ms2rd / (1 - Nysd / ne) + myy
-            efrt2.y = uf2sk : uf_2s.Add(efrt2)
+            pnt.y = uf2sk : uf_2s.Add(pnt)
 
             uf2pk = Nysd / nkprd - 2 * Nysd / nrd + (m2min - Nysd * za) / mp2rd / (1 - Nysd / ne) + myy
-            efrt2.y = uf2pk : uf_2p.Add(efrt2)
+            pnt.y = uf2pk : uf_2p.Add(pnt)
 
             ' ufmin is reused here to hold the envelope, the largest of the four ratios at this
             ' za.
@@ -194,17 +194,17 @@ Partial Public Module GirderCalculator
             za = k * 0.001 + 0.001
 
             uf1sk = Nysd / nksrd1 + (m1max - Nysd * za) / ms1rd / (1 - Nysd / ne) + myy
-            Dim efrt2 As New DnvGraphPoint
-            efrt2.x = k : efrt2.y = uf1sk : uf_1s.Add(efrt2)
+            Dim pnt As New DnvGraphPoint
+            pnt.x = k : pnt.y = uf1sk : uf_1s.Add(pnt)
 
             uf1pk = Nysd / nkprd1 - 2 * Nysd / nrd1 + (m1max - Nysd * za) / mp1rd / (1 - Nysd / ne) + myy
-            efrt2.y = uf1pk : uf_1p.Add(efrt2)
+            pnt.y = uf1pk : uf_1p.Add(pnt)
 
             uf2sk = Nysd / nksrd - 2 * Nysd / nrd + (m2max + Nysd * za) / mst2rd / (1 - Nysd / ne) + myy
-            efrt2.y = uf2sk : uf_2s.Add(efrt2)
+            pnt.y = uf2sk : uf_2s.Add(pnt)
 
             uf2pk = Nysd / nkprd + (m2max + Nysd * za) / mp2rd / (1 - Nysd / ne) + myy
-            efrt2.y = uf2pk : uf_2p.Add(efrt2)
+            pnt.y = uf2pk : uf_2p.Add(pnt)
 
             ufmin = uf1sk
             If uf1pk > ufmin Then ufmin = uf1pk

@@ -4,7 +4,7 @@ Partial Public Module GirderCalculator
 
     Public Sub CalcGirderYield(ByRef dnv As GlobalStipla.sStipla)
 
-        Dim punat, punatG As String
+        Dim platePoint, girderPoint As String
         Dim sig, sigb1, sigb2, sigvmd, sigv1, sigv2, sigv3, sigyzd, sigs1, sigs2, sigs3 As Single
 
         ' When responsecont and response_12 are both 0, points 1, 2 and 3 are all checked and the
@@ -42,16 +42,16 @@ Partial Public Module GirderCalculator
 
 
             '-------------------
-            punat = "1"
+            platePoint = "1"
             ' Keep the largest equivalent stress. The comparisons are strict, so on a tie the
-            ' lower point number stays in punat, which labels the printed result.
+            ' lower point number stays in platePoint, which labels the printed result.
             sigvmd = sigv1
             If sigv2 > sigvmd Then
-                punat = "2"
+                platePoint = "2"
                 sigvmd = sigv2
             End If
             If sigv3 > sigvmd Then
-                punat = "3"
+                platePoint = "3"
                 sigvmd = sigv3
             End If
 
@@ -78,14 +78,14 @@ Partial Public Module GirderCalculator
             sigs3 = Math.Abs(GlobalParameter.sigy3 + sigb1)
 
             '-------------------------
-            punatG = "1"
+            girderPoint = "1"
             sigyzd = sigs1
             If sigs2 > sigyzd Then
-                punatG = "2"
+                girderPoint = "2"
                 sigyzd = sigs2
             End If
             If (sigs3 > sigyzd) Then
-                punatG = "3"
+                girderPoint = "3"
                 sigyzd = sigs3
             End If
 
@@ -98,7 +98,7 @@ Partial Public Module GirderCalculator
             ' Response 1 path: only point 2 is evaluated, with msf in place of mcf.
             sig = GlobalParameter.sigy2 + sigb2
             sigvmd = Math.Sqrt(sig ^ 2 + GlobalParameter.sigx2 ^ 2 - sig * GlobalParameter.sigx2 + 3 * GlobalParameter.Tau2 ^ 2)
-            punat = "2"
+            platePoint = "2"
 
             ' In this path the divisor is Cvm*ReH, unlike the fyp/gm form used for the three-point
             ' check.
@@ -108,7 +108,7 @@ Partial Public Module GirderCalculator
             'Sagg Side
             'PosP - NegS
 
-            punatG = "2"
+            girderPoint = "2"
             sigb2 = (GlobalParameter.psd * GlobalParameter.lm * GlobalParameter.lg ^ 2 / GlobalParameter.msf - GlobalParameter.M2 * 1000000.0) / GlobalParameter.weg_yield2
             '-------------
             sigyzd = Math.Abs(GlobalParameter.sigy2 + sigb2)
@@ -118,14 +118,14 @@ Partial Public Module GirderCalculator
 
         ' Elements 0-3 are display text pieces. Element 4 holds the allowable value itself rather
         ' than formatted text.
-        GlobalStipla.ResG.OS_GiYieldPl(0) = "Point " & punat & "p: UF = Sigvmd/(Cvm*ReH) = "
+        GlobalStipla.ResG.OS_GiYieldPl(0) = "Point " & platePoint & "p: UF = Sigvmd/(Cvm*ReH) = "
         GlobalStipla.ResG.OS_GiYieldPl(1) = Format(sigvmd, "0.0") & "/(" & Format(GlobalParameter.Cvm, "0.00") & "*"
         GlobalStipla.ResG.OS_GiYieldPl(1) = GlobalStipla.ResG.OS_GiYieldPl(1) & Format(GlobalParameter.ReH, "#0") & ") = "
         GlobalStipla.ResG.OS_GiYieldPl(2) = Format(GlobalParameter.UFyp, "0.00")
         GlobalStipla.ResG.OS_GiYieldPl(3) = " < " & Format(GlobalParameter.ufAllowOSyield, "0.00")
         GlobalStipla.ResG.OS_GiYieldPl(4) = GlobalParameter.ufAllowOSyield
 
-        GlobalStipla.ResG.OS_GiYieldSt(0) = "Point " & punatG & "g: UF = Sigb/(Cs*Reh) = "
+        GlobalStipla.ResG.OS_GiYieldSt(0) = "Point " & girderPoint & "g: UF = Sigb/(Cs*Reh) = "
         GlobalStipla.ResG.OS_GiYieldSt(1) = Format(sigyzd, "0.0") & "/(" & Format(GlobalParameter.Cs, "0.00") & "*"
         GlobalStipla.ResG.OS_GiYieldSt(1) = GlobalStipla.ResG.OS_GiYieldSt(1) & Format(GlobalParameter.ReH, "#0") & ") = "
         GlobalStipla.ResG.OS_GiYieldSt(2) = Format(GlobalParameter.UFys, "0.00")
@@ -145,7 +145,7 @@ Partial Public Module GirderCalculator
             Dim unity_zp(2) As Single
 
             'PosP
-            punat = "1"
+            platePoint = "1"
             sigv1 = Math.Sqrt(GlobalParameter.sigy1 ^ 2 + GlobalParameter.sigx1 ^ 2 - GlobalParameter.sigy1 * GlobalParameter.sigx1 + 3 * GlobalParameter.Tau1 ^ 2)
             ' The pressure moment is divided by the residual capacity ReHd*(1 - sigv1/ReHd) = ReHd
             ' - sigv1. For example, lg 5000, lm 3000, psd 0.1 and mcs 12 give 6.25e8. With ReHd
@@ -155,13 +155,13 @@ Partial Public Module GirderCalculator
             If sigv1 >= GlobalParameter.ReHd Then unity_zp(0) = Single.PositiveInfinity
 
             'SagP
-            punat = "2"
+            platePoint = "2"
             sigv2 = Math.Sqrt(GlobalParameter.sigy2 ^ 2 + GlobalParameter.sigx2 ^ 2 - GlobalParameter.sigy2 * GlobalParameter.sigx2 + 3 * GlobalParameter.Tau2 ^ 2)
             unity_zp(1) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcf / (1 - sigv2 / GlobalParameter.ReHd) / GlobalParameter.ReHd)
             If sigv2 >= GlobalParameter.ReHd Then unity_zp(1) = Single.PositiveInfinity
 
             ' set zp = max
-            punat = "3"
+            platePoint = "3"
             sigv3 = Math.Sqrt(GlobalParameter.sigy3 ^ 2 + GlobalParameter.sigx3 ^ 2 - GlobalParameter.sigy3 * GlobalParameter.sigx3 + 3 * GlobalParameter.Tau3 ^ 2)
 
             unity_zp(2) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigv3 / GlobalParameter.ReHd) / GlobalParameter.ReHd)
@@ -175,13 +175,13 @@ Partial Public Module GirderCalculator
 
 
             If unity_zp(1) > tol2 Then
-                punat = "2"
+                platePoint = "2"
                 tol2 = unity_zp(1)
                 sigvmd = sigv2
                 GlobalParameter.ufzp = tol2 / GlobalParameter.wep_yield2
             End If
             If unity_zp(0) > tol2 Then
-                punat = "1"
+                platePoint = "1"
                 tol2 = unity_zp(0)
                 sigvmd = sigv1
                 GlobalParameter.ufzp = tol2 / GlobalParameter.wep_yield1
@@ -192,7 +192,7 @@ Partial Public Module GirderCalculator
             'Pos P-neg S
             Dim unity_zs(1) As Single
 
-            punatG = "1"
+            girderPoint = "1"
             sigyzd = Math.Abs(GlobalParameter.sigy1)
 
             ' The stiffener side reduces capacity by the transverse stress magnitude alone, not by
@@ -200,7 +200,7 @@ Partial Public Module GirderCalculator
             unity_zs(0) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
             If sigyzd >= GlobalParameter.ReHd Then unity_zs(0) = Single.PositiveInfinity
 
-            punatG = "3"
+            girderPoint = "3"
             sigyzd = Math.Abs(GlobalParameter.sigy3)
 
             unity_zs(1) = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.mcs / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
@@ -209,7 +209,7 @@ Partial Public Module GirderCalculator
             'Sagg Side
             'Pos P - Neg S
 
-            punatG = "2"
+            girderPoint = "2"
             sigyzd = Math.Abs(GlobalParameter.sigy2)
 
 
@@ -220,12 +220,12 @@ Partial Public Module GirderCalculator
             GlobalParameter.ufzs = tol3 / GlobalParameter.weg_yield2
 
             If unity_zs(1) > tol3 Then
-                punatG = "3"
+                girderPoint = "3"
                 tol3 = unity_zs(1)
                 GlobalParameter.ufzs = unity_zs(1) / GlobalParameter.weg_yield1
             End If
             If unity_zs(0) > tol3 Then
-                punatG = "1"
+                girderPoint = "1"
                 tol3 = unity_zs(0)
                 GlobalParameter.ufzs = tol3 / GlobalParameter.weg_yield1
             End If
@@ -233,12 +233,12 @@ Partial Public Module GirderCalculator
             ' Single-point path: point 2 with msf supplies both the plate and stiffener
             ' requirements.
             sigvmd = Math.Sqrt(GlobalParameter.sigy2 ^ 2 + GlobalParameter.sigx2 ^ 2 - GlobalParameter.sigy2 * GlobalParameter.sigx2 + 3 * GlobalParameter.Tau2 ^ 2)
-            punat = "2"
+            platePoint = "2"
             tol2 = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.msf / (1 - sigvmd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
             If sigvmd >= GlobalParameter.ReHd Then tol2 = Single.PositiveInfinity
             GlobalParameter.ufzp = tol2 / GlobalParameter.wep_yield2
 
-            punatG = "2"
+            girderPoint = "2"
             sigyzd = Math.Abs(GlobalParameter.sigy2)
 
             tol3 = (GlobalParameter.lg ^ 2 * GlobalParameter.lm * Math.Abs(GlobalParameter.psd) / GlobalParameter.msf / (1 - sigyzd / GlobalParameter.ReHd) / GlobalParameter.ReHd)
@@ -248,10 +248,10 @@ Partial Public Module GirderCalculator
         End If
 
 
-        GlobalStipla.ResG.OS_GiZpl(0) = "Point " & punat & "p: Sigjd = " & Format(sigvmd, "0.0") & " MPa  UF = Zs/Wp  = "
-        ' The printed divisor follows punat, so it matches the modulus used for ufzp: wep_yield2
+        GlobalStipla.ResG.OS_GiZpl(0) = "Point " & platePoint & "p: Sigjd = " & Format(sigvmd, "0.0") & " MPa  UF = Zs/Wp  = "
+        ' The printed divisor follows platePoint, so it matches the modulus used for ufzp: wep_yield2
         ' only for point 2.
-        If punat = "2" Then
+        If platePoint = "2" Then
             GlobalStipla.ResG.OS_GiZpl(1) = Format(tol2, "0.000E+0") & "/" & Format(GlobalParameter.wep_yield2, "0.000E+0") & " = "
         Else
             GlobalStipla.ResG.OS_GiZpl(1) = Format(tol2, "0.000E+0") & "/" & Format(GlobalParameter.wep_yield1, "0.000E+0") & " = "
@@ -261,8 +261,8 @@ Partial Public Module GirderCalculator
         GlobalStipla.ResG.OS_GiZpl(4) = GlobalParameter.ufAllowOS
 
 
-        GlobalStipla.ResG.OS_GiZst(0) = "Point " & punatG & "g: Sigxd = " & Format(sigyzd, "0.0") & " MPa  UF = Zs/Ws  = "
-        If punatG = "2" Then
+        GlobalStipla.ResG.OS_GiZst(0) = "Point " & girderPoint & "g: Sigxd = " & Format(sigyzd, "0.0") & " MPa  UF = Zs/Ws  = "
+        If girderPoint = "2" Then
             GlobalStipla.ResG.OS_GiZst(1) = Format(tol3, "0.000E+0") & "/" & Format(GlobalParameter.weg_yield2, "0.000E+0") & " = "
         Else
             GlobalStipla.ResG.OS_GiZst(1) = Format(tol3, "0.000E+0") & "/" & Format(GlobalParameter.weg_yield1, "0.000E+0") & " = "

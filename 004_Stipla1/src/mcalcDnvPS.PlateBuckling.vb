@@ -80,7 +80,7 @@ Partial Public Module mcalcDnvPS
         Dim tauvs As Single
         Dim cpl As Single
         Dim cs As Single
-        Dim csa_Renamed As Single
+        Dim naOffset As Single
         ' Each stress is turned into a force on the effective area sm*t + sta. The sign is flipped
         ' so compression is positive, and tension is clipped to zero.
         sigx1 = -GlobalParameter.sigx1 * (GlobalParameter.sm * GlobalParameter.t + GlobalParameter.sta)
@@ -184,10 +184,10 @@ Partial Public Module mcalcDnvPS
         GlobalParameter.taurdl = GlobalParameter.taucrl / GlobalParameter.gm
         ' Neutral-axis offset of the plate-plus-stiffener section from plate mid-thickness; the
         ' stiffener area sta acts at stez + t/2.
-        csa_Renamed = GlobalParameter.sta * (GlobalParameter.stez + GlobalParameter.t / 2.0) / (GlobalParameter.sta + GlobalParameter.sm * GlobalParameter.t)
+        naOffset = GlobalParameter.sta * (GlobalParameter.stez + GlobalParameter.t / 2.0) / (GlobalParameter.sta + GlobalParameter.sm * GlobalParameter.t)
         ' Parallel-axis moment of inertia: plate own term, stiffener own term stiy, and the two
-        ' area offsets from csa_Renamed.
-        GlobalParameter.stis = CSng(GlobalParameter.sm * GlobalParameter.t * GlobalParameter.t * GlobalParameter.t / 12.0 + GlobalParameter.stiy + GlobalParameter.sta * Pow(GlobalParameter.stez + GlobalParameter.t / 2.0 - csa_Renamed, 2.0) + GlobalParameter.sm * GlobalParameter.t * Pow(csa_Renamed, 2.0))
+        ' area offsets from naOffset.
+        GlobalParameter.stis = CSng(GlobalParameter.sm * GlobalParameter.t * GlobalParameter.t * GlobalParameter.t / 12.0 + GlobalParameter.stiy + GlobalParameter.sta * Pow(GlobalParameter.stez + GlobalParameter.t / 2.0 - naOffset, 2.0) + GlobalParameter.sm * GlobalParameter.t * Pow(naOffset, 2.0))
         cpl = CSng(Pow(GlobalParameter.t, 3.0) * GlobalParameter.sm / 10.9)
         ' cs grows with the fourth root of cpl*stis^3 and falls with l^2.
         cs = CSng(36.0 * GlobalParameter.E / GlobalParameter.sm / GlobalParameter.t / Pow(GlobalParameter.l, 2.0) * Pow(cpl * Pow(GlobalParameter.stis, 3.0), 0.25))

@@ -18,9 +18,9 @@ Partial Public Module mcalcDnvPS
         Dim q As Single
         Dim stiffcontact As Single
         Dim lamdaTors, lks_temp, stTEMP As Single
-        Dim verstärken, umformulieren As Single
+        Dim mu, phi As Single
         Dim verlforma As String
-        Dim ldag As Single
+        Dim mc As Single
 
         ' -2 is below any utilisation, so a factor that no routine below writes cannot win the
         ' maximum taken at the end.
@@ -117,14 +117,14 @@ Partial Public Module mcalcDnvPS
                 fet = (beta + 2 * (sth / lt) ^ 2) * stiffcontact * (sttw / sth) ^ 2
         End Select
 
-        ' For lamdaTors ≤ 0.6 the full fys holds. Above that, with μ = umformulieren: at λ = 1, μ
-        ' = 2.14, √(4.5796−4) ≈ 0.761, so fr ≈ 0.689·fys.
+        ' For lamdaTors ≤ 0.6 the full fys holds. Above that, with phi = 1 + mu + λ²: at λ = 1,
+        ' phi = 2.14, √(4.5796−4) ≈ 0.761, so fr ≈ 0.689·fys.
         If responsestiff < 7 Or responsestiff = 9 Then
             lamdaTors = Math.Sqrt(fys / fet)
-            verstärken = 0.35 * (lamdaTors - 0.6)
-            umformulieren = 1 + verstärken + lamdaTors ^ 2
+            mu = 0.35 * (lamdaTors - 0.6)
+            phi = 1 + mu + lamdaTors ^ 2
             If lamdaTors > 0.6 Then
-                fr = fys * (umformulieren - Math.Sqrt(umformulieren ^ 2 - 4 * lamdaTors ^ 2)) / 2 / lamdaTors ^ 2
+                fr = fys * (phi - Math.Sqrt(phi ^ 2 - 4 * lamdaTors ^ 2)) / 2 / lamdaTors ^ 2
             Else
                 fr = fys
             End If
@@ -136,10 +136,10 @@ Partial Public Module mcalcDnvPS
         ' Same curve form with threshold 0.2 and factor 0.34 + 0.08·zt/ie, applied to fr rather
         ' than fys, gives fks.
         lamdast = Math.Sqrt(fr / fe)
-        verstärken = (0.34 + 0.08 * zt / ie) * (lamdast - 0.2)
-        umformulieren = 1 + verstärken + lamdast ^ 2
+        mu = (0.34 + 0.08 * zt / ie) * (lamdast - 0.2)
+        phi = 1 + mu + lamdast ^ 2
         If lamdast > 0.2 Then
-            fks = fr * (umformulieren - Math.Sqrt(umformulieren ^ 2 - 4 * lamdast ^ 2)) / 2 / lamdast ^ 2
+            fks = fr * (phi - Math.Sqrt(phi ^ 2 - 4 * lamdast ^ 2)) / 2 / lamdast ^ 2
         Else
             fks = fr
         End If
@@ -167,11 +167,11 @@ Partial Public Module mcalcDnvPS
 
         If (responsestiff < 7) Or (responsestiff = 9) Then
             lamdaTors = Math.Sqrt(fys / fet)
-            verstärken = 0.35 * (lamdaTors - 0.6)
+            mu = 0.35 * (lamdaTors - 0.6)
 
-            umformulieren = 1 + verstärken + lamdaTors ^ 2
+            phi = 1 + mu + lamdaTors ^ 2
             If lamdaTors > 0.6 Then
-                fr04 = fys * (umformulieren - Math.Sqrt(umformulieren ^ 2 - 4 * lamdaTors ^ 2)) / 2 / lamdaTors ^ 2
+                fr04 = fys * (phi - Math.Sqrt(phi ^ 2 - 4 * lamdaTors ^ 2)) / 2 / lamdaTors ^ 2
             Else
                 fr04 = fys
             End If
@@ -200,11 +200,11 @@ Partial Public Module mcalcDnvPS
 
         If responsestiff < 7 Or responsestiff = 9 Then
             lamdaTors = Math.Sqrt(fys / fet)
-            verstärken = 0.35 * (lamdaTors - 0.6)
+            mu = 0.35 * (lamdaTors - 0.6)
 
-            umformulieren = 1 + verstärken + lamdaTors ^ 2
+            phi = 1 + mu + lamdaTors ^ 2
             If lamdaTors > 0.6 Then
-                fr08 = fys * (umformulieren - Math.Sqrt(umformulieren ^ 2 - 4 * lamdaTors ^ 2)) / 2 / lamdaTors ^ 2
+                fr08 = fys * (phi - Math.Sqrt(phi ^ 2 - 4 * lamdaTors ^ 2)) / 2 / lamdaTors ^ 2
             Else
                 fr08 = fys
             End If
@@ -218,28 +218,28 @@ Partial Public Module mcalcDnvPS
 
         ' The plate-side column curve uses fyEff and zp in place of fr and zt.
         lamdapl = Math.Sqrt(fyEff / fe)
-        verstärken = (0.34 + 0.08 * zp / ie) * (lamdapl - 0.2)
+        mu = (0.34 + 0.08 * zp / ie) * (lamdapl - 0.2)
 
-        umformulieren = 1 + verstärken + lamdapl ^ 2
+        phi = 1 + mu + lamdapl ^ 2
         If lamdapl > 0.2 Then
-            fkp = fyEff * (umformulieren - Math.Sqrt(umformulieren ^ 2 - 4 * lamdapl ^ 2)) / 2 / lamdapl ^ 2
+            fkp = fyEff * (phi - Math.Sqrt(phi ^ 2 - 4 * lamdapl ^ 2)) / 2 / lamdapl ^ 2
         Else
             fkp = fyEff
         End If
 
-        ' ldag depends on the end condition and scales both c01 and c02.
+        ' mc depends on the end condition and scales both c01 and c02.
         If responsecont = 0 Then
-            ldag = 13.3
+            mc = 13.3
         Else
-            ldag = 8.9
+            mc = 8.9
         End If
 
         ' kc and c0 are formed separately for spacings s1 and s2 and combined below.
         kc1 = 2 * (1 + Math.Sqrt(1 + 10.9 * stis / t ^ 3 / s1))
-        c01 = wes * fyp * ldag / kc1 / E / t ^ 2 / s1
+        c01 = wes * fyp * mc / kc1 / E / t ^ 2 / s1
 
         kc2 = 2 * (1 + Math.Sqrt(1 + 10.9 * stis / t ^ 3 / s2))
-        c02 = wes * fyp * ldag / kc2 / E / t ^ 2 / s2
+        c02 = wes * fyp * mc / kc2 / E / t ^ 2 / s2
 
         p01 = Sigysd614 * c01
         p02 = Sigysd614 * c02

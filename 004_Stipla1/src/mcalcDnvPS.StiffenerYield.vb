@@ -20,7 +20,7 @@ Partial Public Module mcalcDnvPS
 
         ' start main calculation routine.
         Dim msigxx, msigxpoint, sigmad, sigxd, sigxd2, sigmadd As Single
-        Dim ax2, abx As String
+        Dim platePoint, stiffPoint As String
 
         ' determine point giving design stresses for stiffened plate and serrated flange
         If GlobalParameter.responsecont = 0 Then
@@ -42,15 +42,15 @@ Partial Public Module mcalcDnvPS
             msigxpoint = GlobalParameter.sigx2 + msigxx
             sigxd = Math.Sqrt(msigxpoint ^ 2 + GlobalParameter.sigy2 ^ 2 - msigxpoint * GlobalParameter.sigy2 + 3 * GlobalParameter.Tau2 ^ 2)
 
-            ax2 = "1"
+            platePoint = "1"
             sigmad = sigmad
             ' The point with the largest equivalent stress wins, and a tie keeps the earlier
-            ' point. ax2 carries that point's number into the report label.
+            ' point. platePoint carries that point's number into the report label.
             If sigxd > sigmad Then
-                ax2 = "2" : sigmad = sigxd
+                platePoint = "2" : sigmad = sigxd
             End If
             If sigxd2 > sigmad Then
-                ax2 = "3" : sigmad = sigxd2
+                platePoint = "3" : sigmad = sigxd2
             End If
             GlobalParameter.ufyp = sigmad / (GlobalParameter.Cvm * GlobalParameter.ReH)
 
@@ -65,14 +65,14 @@ Partial Public Module mcalcDnvPS
             sigxx1d = Math.Abs(GlobalParameter.sigx1 + msigxx)
             sigxx2d = Math.Abs(GlobalParameter.sigx2 + msigxpoint)
             sigxx3d = Math.Abs(GlobalParameter.sigx3 + msigxx)
-            ' Same selection as on the plate side, with abx naming the governing point for the
+            ' Same selection as on the plate side, with stiffPoint naming the governing point for the
             ' report.
-            abx = "1" : sigmadd = sigxx1d
+            stiffPoint = "1" : sigmadd = sigxx1d
             If sigxx2d > sigmadd Then
-                abx = "2" : sigmadd = sigxx2d
+                stiffPoint = "2" : sigmadd = sigxx2d
             End If
             If sigxx3d > sigmadd Then
-                abx = "3" : sigmadd = sigxx3d
+                stiffPoint = "3" : sigmadd = sigxx3d
             End If
             GlobalParameter.ufys = sigmadd / (GlobalParameter.Cs * GlobalParameter.ReH)
 
@@ -82,11 +82,11 @@ Partial Public Module mcalcDnvPS
             msigxx = (-1 * GlobalParameter.psd * GlobalParameter.sm * GlobalParameter.l ^ 2) / GlobalParameter.msf / GlobalParameter.wep_yield
             msigxpoint = GlobalParameter.sigx2 + msigxx
             sigmad = Math.Sqrt(msigxpoint ^ 2 + GlobalParameter.sigy2 ^ 2 - msigxpoint * GlobalParameter.sigy2 + 3 * GlobalParameter.Tau2 ^ 2)
-            ax2 = "2"
+            platePoint = "2"
             GlobalParameter.ufyp = sigmad / (GlobalParameter.Cvm * GlobalParameter.ReH)
 
             'UF for OS axial local plate
-            abx = "2"
+            stiffPoint = "2"
             msigxpoint = (GlobalParameter.psd * GlobalParameter.sm * GlobalParameter.l ^ 2) / GlobalParameter.msf / GlobalParameter.wes_yield
             sigmadd = Math.Abs(GlobalParameter.sigx2 + msigxpoint)
             GlobalParameter.ufys = sigmadd / (GlobalParameter.Cs * GlobalParameter.ReH)
@@ -94,7 +94,7 @@ Partial Public Module mcalcDnvPS
 
 
         'Set values for printed output
-        GlobalStipla.ResPS.OS_StYieldPl(0) = "Point " & ax2 & "p: UF = Sigvmd/(Cvm*Reh)  = "
+        GlobalStipla.ResPS.OS_StYieldPl(0) = "Point " & platePoint & "p: UF = Sigvmd/(Cvm*Reh)  = "
         Dim tx As String
         tx = Format(sigmad, "0.0") & "/(" & Format(GlobalParameter.Cvm, "0.00") & "*"
         GlobalStipla.ResPS.OS_StYieldPl(1) = tx & Format(GlobalParameter.ReH, "#0") & ") = "
@@ -102,7 +102,7 @@ Partial Public Module mcalcDnvPS
         GlobalStipla.ResPS.OS_StYieldPl(3) = " < " & Format(GlobalParameter.ufAllowOSyield, "0.00")
         GlobalStipla.ResPS.OS_StYieldPl(4) = GlobalParameter.ufAllowOSyield
 
-        GlobalStipla.ResPS.OS_StYieldSt(0) = "Point " & abx & "s: UF = Sigb/(Cs*Reh)  = "
+        GlobalStipla.ResPS.OS_StYieldSt(0) = "Point " & stiffPoint & "s: UF = Sigb/(Cs*Reh)  = "
         tx = Format(sigmadd, "0.0") & "/(" & Format(GlobalParameter.Cs, "0.00") & "*"
         GlobalStipla.ResPS.OS_StYieldSt(1) = tx & Format(GlobalParameter.ReH, "#0") & ") = "
         GlobalStipla.ResPS.OS_StYieldSt(2) = Format(GlobalParameter.ufys, "0.00")
@@ -115,9 +115,9 @@ Partial Public Module mcalcDnvPS
 
         'For OS axial chk flange
         If GlobalParameter.responsecont = 0 Then
-            ' The ax2 values set between these steps are replaced by the selection that follows,
+            ' The platePoint values set between these steps are replaced by the selection that follows,
             ' so only that selection fixes the label.
-            ax2 = "1"
+            platePoint = "1"
             ' Required modulus Z = l²·sm·|psd|/(m·fac_of_p·ReHd), where fac_of_p = 1 − σvm/ReHd
             ' shrinks the capacity that is left for bending. For example, l=3000, sm=600, psd=0.1,
             ' m=12, σvm=100 and ReHd=300 give 4.5e7/(2/3)/300 = 2.25e5.
@@ -126,13 +126,13 @@ Partial Public Module mcalcDnvPS
             fac_of_p = 1 - sigxd1 / GlobalParameter.ReHd
             UF1 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
             If fac_of_p <= 0 Then UF1 = Single.PositiveInfinity
-            ax2 = "2"
+            platePoint = "2"
             fac_of_s = GlobalParameter.mcf
             sigxd = Math.Sqrt(GlobalParameter.sigx2 ^ 2 + GlobalParameter.sigy2 ^ 2 - GlobalParameter.sigx2 * GlobalParameter.sigy2 + 3 * GlobalParameter.Tau2 ^ 2)
             fac_of_p = 1 - sigxd / GlobalParameter.ReHd
             UF2 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
             If fac_of_p <= 0 Then UF2 = Single.PositiveInfinity
-            ax2 = "3"
+            platePoint = "3"
             fac_of_s = GlobalParameter.mcs
             sigxd2 = Math.Sqrt(GlobalParameter.sigx3 ^ 2 + GlobalParameter.sigy3 ^ 2 - GlobalParameter.sigx3 * GlobalParameter.sigy3 + 3 * GlobalParameter.Tau3 ^ 2)
             fac_of_p = 1 - sigxd2 / GlobalParameter.ReHd
@@ -142,18 +142,18 @@ Partial Public Module mcalcDnvPS
             ' Point 2 starts as the candidate and divides by wep_yield, while points 1 and 3
             ' divide by wep_yield1. The ranking compares the required moduli Z before dividing by
             ' each side's modulus, and a tie keeps point 2.
-            ax2 = "2"
+            platePoint = "2"
             zpmax = UF2
             sigmad = sigxd
             GlobalParameter.ufzp = zpmax / GlobalParameter.wep_yield
             If UF1 > zpmax Then
-                ax2 = "1"
+                platePoint = "1"
                 zpmax = UF1
                 sigmad = sigxd1
                 GlobalParameter.ufzp = zpmax / GlobalParameter.wep_yield1
             End If
             If UF3 > zpmax Then
-                ax2 = "3"
+                platePoint = "3"
                 zpmax = UF3
                 sigmad = sigxd2
                 GlobalParameter.ufzp = zpmax / GlobalParameter.wep_yield1
@@ -162,19 +162,19 @@ Partial Public Module mcalcDnvPS
 
             ' On the stiffener side the reduction uses only |sigx| at each point, with no sigy or
             ' shear, before the same Z formula is applied.
-            abx = "1"
+            stiffPoint = "1"
             fac_of_s = GlobalParameter.mcs
             sigmadd = Math.Abs(GlobalParameter.sigx1)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
             UF1 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
             If fac_of_p <= 0 Then UF1 = Single.PositiveInfinity
-            abx = "2"
+            stiffPoint = "2"
             fac_of_s = GlobalParameter.mcf
             sigmadd = Math.Abs(GlobalParameter.sigx2)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
             UF2 = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
             If fac_of_p <= 0 Then UF2 = Single.PositiveInfinity
-            abx = "3"
+            stiffPoint = "3"
             fac_of_s = GlobalParameter.mcs
             sigmadd = Math.Abs(GlobalParameter.sigx3)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
@@ -183,18 +183,18 @@ Partial Public Module mcalcDnvPS
 
             ' Same ranking as on the plate side, using wes_yield for point 2 and wes_yield1 for
             ' points 1 and 3.
-            abx = "2"
+            stiffPoint = "2"
             zsmax = UF2
             sigmadd = Math.Abs(GlobalParameter.sigx2)
             GlobalParameter.ufzs = zsmax / GlobalParameter.wes_yield
             If UF1 > zsmax Then
-                abx = "1"
+                stiffPoint = "1"
                 zsmax = UF1
                 sigmadd = Math.Abs(GlobalParameter.sigx1)
                 GlobalParameter.ufzs = zsmax / GlobalParameter.wes_yield1
             End If
             If UF3 > zsmax Then
-                abx = "3"
+                stiffPoint = "3"
                 zsmax = UF3
                 sigmadd = Math.Abs(GlobalParameter.sigx3)
                 GlobalParameter.ufzs = zsmax / GlobalParameter.wes_yield1
@@ -203,14 +203,14 @@ Partial Public Module mcalcDnvPS
         Else
             ' Only point 2 is checked, with msf, using the same Z formula for both sides.
             sigmad = Math.Sqrt(GlobalParameter.sigx2 ^ 2 + GlobalParameter.sigy2 ^ 2 - GlobalParameter.sigx2 * GlobalParameter.sigy2 + 3 * GlobalParameter.Tau2 ^ 2)
-            ax2 = "2"
+            platePoint = "2"
             fac_of_s = GlobalParameter.msf
             fac_of_p = 1 - sigmad / GlobalParameter.ReHd
             zpmax = GlobalParameter.l ^ 2 * GlobalParameter.sm * Math.Abs(GlobalParameter.psd) / fac_of_s / fac_of_p / GlobalParameter.ReHd
             If fac_of_p <= 0 Then zpmax = Single.PositiveInfinity
             GlobalParameter.ufzp = zpmax / GlobalParameter.wep_yield
 
-            abx = "2"
+            stiffPoint = "2"
             fac_of_s = GlobalParameter.msf
             sigmadd = Math.Abs(GlobalParameter.sigx2)
             fac_of_p = 1 - sigmadd / GlobalParameter.ReHd
@@ -221,10 +221,10 @@ Partial Public Module mcalcDnvPS
         End If
 
         'Set values for printed output
-        GlobalStipla.ResPS.OS_StZp1(0) = "Point " & ax2 & "p: Sigjd = " & Format(sigmad, "0.0") & " MPa  UF = Zs/Wp  = "
+        GlobalStipla.ResPS.OS_StZp1(0) = "Point " & platePoint & "p: Sigjd = " & Format(sigmad, "0.0") & " MPa  UF = Zs/Wp  = "
         ' The printed divisor must match the one used for ufzp, which is wep_yield for point 2 and
         ' wep_yield1 otherwise.
-        If ax2 = "2" Then
+        If platePoint = "2" Then
             GlobalStipla.ResPS.OS_StZp1(1) = Format(zpmax, "0.000E+0") & "/" & Format(GlobalParameter.wep_yield, "0.000E+0") & " = "
         Else
             GlobalStipla.ResPS.OS_StZp1(1) = Format(zpmax, "0.000E+0") & "/" & Format(GlobalParameter.wep_yield1, "0.000E+0") & " = "
@@ -233,9 +233,9 @@ Partial Public Module mcalcDnvPS
         GlobalStipla.ResPS.OS_StZp1(3) = " < " & Format(GlobalParameter.ufAllowOS, "0.00")
         GlobalStipla.ResPS.OS_StZp1(4) = GlobalParameter.ufAllowOS
 
-        GlobalStipla.ResPS.OS_StZst(0) = "Point " & abx & "s: Sigxd = " & Format(sigmadd, "0.0") & " MPa  UF = Zs/Ws  = "
+        GlobalStipla.ResPS.OS_StZst(0) = "Point " & stiffPoint & "s: Sigxd = " & Format(sigmadd, "0.0") & " MPa  UF = Zs/Ws  = "
         ' Mirrors the plate row, using wes_yield for point 2 and wes_yield1 for points 1 and 3.
-        If abx = "2" Then
+        If stiffPoint = "2" Then
             GlobalStipla.ResPS.OS_StZst(1) = Format(zsmax, "0.000E+0") & "/" & Format(GlobalParameter.wes_yield, "0.000E+0") & " = "
         Else
             GlobalStipla.ResPS.OS_StZst(1) = Format(zsmax, "0.000E+0") & "/" & Format(GlobalParameter.wes_yield1, "0.000E+0") & " = "
