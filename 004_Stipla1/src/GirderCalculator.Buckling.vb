@@ -41,7 +41,7 @@ Partial Public Module GirderCalculator
         Else
             GlobalParameter.lk = GlobalParameter.lks
         End If
-        ue = 3.141592894! ^ 2 * GlobalParameter.E / 12 / 0.91
+        ue = GlobalVariables.pi ^ 2 * GlobalParameter.E / 12 / 0.91
         ulp = GlobalParameter.E / 2.6
         If GlobalParameter.wep2 < GlobalParameter.weg2 Then uep = GlobalParameter.wep2 Else uep = GlobalParameter.weg2
         ulds = 12 * uep * GlobalParameter.fys / (GlobalParameter.lg ^ 2 * GlobalParameter.gm * GlobalParameter.lm)
@@ -82,7 +82,7 @@ Partial Public Module GirderCalculator
         ' 6 use the flanged-section formula with stiz, and all other types use the web-only
         ' formula with sth and sttw.
         If GlobalParameter.responsegird < 4 Or GlobalParameter.responsegird = 6 Then
-            GlobalParameter.fet = 3.141592894! ^ 2 * GlobalParameter.E * GlobalParameter.stiz / (GlobalParameter.staw / 3.0 + GlobalParameter.staf) / GlobalParameter.lt / GlobalParameter.lt
+            GlobalParameter.fet = GlobalVariables.pi ^ 2 * GlobalParameter.E * GlobalParameter.stiz / (GlobalParameter.staw / 3.0 + GlobalParameter.staf) / GlobalParameter.lt / GlobalParameter.lt
         Else
             GlobalParameter.fet = (m + 2 * (GlobalParameter.sth / GlobalParameter.lt) ^ 2) * ulp * (GlobalParameter.sttw / GlobalParameter.sth) ^ 2
         End If
@@ -119,7 +119,7 @@ Partial Public Module GirderCalculator
         ' chosen buckling length, and lamdast is the reduced slenderness against the tripping
         ' strength ft.
         GlobalParameter.ie = Sqrt(GlobalParameter.iy / GlobalParameter.ae)
-        GlobalParameter.fEG = 3.141592894! ^ 2 * GlobalParameter.E * (GlobalParameter.ie) ^ 2 / (GlobalParameter.lk) ^ 2
+        GlobalParameter.fEG = GlobalVariables.pi ^ 2 * GlobalParameter.E * (GlobalParameter.ie) ^ 2 / (GlobalParameter.lk) ^ 2
         GlobalParameter.lamdast = Sqrt(GlobalParameter.ft / GlobalParameter.fEG)
         ' Column curve on the stiffener side, with imperfection growing with zt/ie. At lamdast =
         ' 0.2 it gives trykk = 1.04 and (1.04 - 0.96)/2/0.04 = 1, so fks meets ft at the
@@ -136,7 +136,7 @@ Partial Public Module GirderCalculator
         ' further down.
         If GlobalParameter.lt < 0.4 * GlobalParameter.lg Then ue = GlobalParameter.lt Else ue = 0.4 * GlobalParameter.lg
         If GlobalParameter.responsegird < 4 Or GlobalParameter.responsegird = 6 Then
-            GlobalParameter.fet = 3.141592894! ^ 2 * GlobalParameter.E * GlobalParameter.stiz / (GlobalParameter.staw / 3.0 + GlobalParameter.staf) / ue / ue
+            GlobalParameter.fet = GlobalVariables.pi ^ 2 * GlobalParameter.E * GlobalParameter.stiz / (GlobalParameter.staw / 3.0 + GlobalParameter.staf) / ue / ue
         Else
             GlobalParameter.fet = (m + 2 * (GlobalParameter.sth / ue) ^ 2) * ulp * (GlobalParameter.sttw / GlobalParameter.sth) ^ 2
         End If
@@ -157,7 +157,7 @@ Partial Public Module GirderCalculator
         ' After this, fet holds the 0.8·lg value and not the full-length one saved in fETG.
         If GlobalParameter.lt < 0.8 * GlobalParameter.lg Then ue = GlobalParameter.lt Else ue = 0.8 * GlobalParameter.lg
         If GlobalParameter.responsegird < 4 Or GlobalParameter.responsegird = 6 Then
-            GlobalParameter.fet = 3.141592894! ^ 2 * GlobalParameter.E * GlobalParameter.stiz / (GlobalParameter.staw / 3.0 + GlobalParameter.staf) / ue / ue
+            GlobalParameter.fet = GlobalVariables.pi ^ 2 * GlobalParameter.E * GlobalParameter.stiz / (GlobalParameter.staw / 3.0 + GlobalParameter.staf) / ue / ue
         Else
             GlobalParameter.fet = (m + 2 * (GlobalParameter.sth / ue) ^ 2) * ulp * (GlobalParameter.sttw / GlobalParameter.sth) ^ 2
         End If
@@ -326,7 +326,7 @@ Partial Public Module GirderCalculator
         GlobalParameter.nrd = ((GlobalParameter.sta - (GlobalParameter.ae - GlobalParameter.aen)) * GlobalParameter.fys + GlobalParameter.le * GlobalParameter.t * GlobalParameter.fyp) / GlobalParameter.gm / 1000#
         GlobalParameter.nrd1 = ((GlobalParameter.sta - (GlobalParameter.ae - GlobalParameter.aen1)) * GlobalParameter.fys + GlobalParameter.le * GlobalParameter.t * GlobalParameter.fyp) / GlobalParameter.gm / 1000#
         ' Euler force of the effective section over lk, in the same divided-by-1000 units.
-        GlobalParameter.ne = 3.141592894! ^ 2 * GlobalParameter.E * GlobalParameter.iy / (GlobalParameter.lk) ^ 2 / 1000
+        GlobalParameter.ne = GlobalVariables.pi ^ 2 * GlobalParameter.E * GlobalParameter.iy / (GlobalParameter.lk) ^ 2 / 1000
         ' Moment resistances in the same 1e6 scaling as the moments. Both stiffener-side values
         ' use weg1, ms1rd with the 0.4·lg tripping strength and ms2rd with the 0.8·lg one.
         GlobalParameter.ms1rd = GlobalParameter.weg1 * ulds / GlobalParameter.gm / 1000000.0

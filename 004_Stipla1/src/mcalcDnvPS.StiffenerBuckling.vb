@@ -35,7 +35,7 @@ Partial Public Module mcalcDnvPS
             lk = lks
         End If
 
-        c0 = 3.141593F ^ 2 * E / 12 / 0.91
+        c0 = GlobalVariables.pi ^ 2 * E / 12 / 0.91
         stiffcontact = E / 2.6
 
 
@@ -101,7 +101,7 @@ Partial Public Module mcalcDnvPS
         End If
 
 
-        fe = 3.141593F ^ 2 * E * ie ^ 2 / lk ^ 2
+        fe = GlobalVariables.pi ^ 2 * E * ie ^ 2 / lk ^ 2
         beta = (3 * cc + 0.2) / (cc + 0.2)
 
         ' Type 9 subtracts two sttf from sth, and types 4 and 5 use no flange terms. Other types
@@ -109,10 +109,10 @@ Partial Public Module mcalcDnvPS
         Select Case responsestiff
             Case 0 To 3, 6
                 fet = beta * (staw + (sttf / sttw) ^ 2 * staf) * stiffcontact * (sttw / (sth - sttf)) ^ 2 / (staw + 3 * staf)
-                fet = fet + 3.141593F ^ 2 * E * stiz / (staw / 3 + staf) / lt / lt
+                fet = fet + GlobalVariables.pi ^ 2 * E * stiz / (staw / 3 + staf) / lt / lt
             Case 9
                 fet = beta * (staw + (sttf / sttw) ^ 2 * staf) * stiffcontact * (sttw / (sth - 2 * sttf)) ^ 2 / (staw + 3 * staf)
-                fet = fet + 3.141593F ^ 2 * E * stiz / (staw / 3 + staf) / lt / lt
+                fet = fet + GlobalVariables.pi ^ 2 * E * stiz / (staw / 3 + staf) / lt / lt
             Case 4 To 5
                 fet = (beta + 2 * (sth / lt) ^ 2) * stiffcontact * (sttw / sth) ^ 2
         End Select
@@ -156,10 +156,10 @@ Partial Public Module mcalcDnvPS
         Select Case responsestiff
             Case 0 To 3, 6
                 fet = beta * (staw + (sttf / sttw) ^ 2 * staf) * stiffcontact * (sttw / (sth - sttf)) ^ 2 / (staw + 3 * staf)
-                fet = fet + 3.141593F ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
+                fet = fet + GlobalVariables.pi ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
             Case 9
                 fet = beta * (staw + (sttf / sttw) ^ 2 * staf) * stiffcontact * (sttw / (sth - 2 * sttf)) ^ 2 / (staw + 3 * staf)
-                fet = fet + 3.141593F ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
+                fet = fet + GlobalVariables.pi ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
             Case 4 To 5
                 fet = (beta + 2 * (sth / lks_temp) ^ 2) * stiffcontact * (sttw / sth) ^ 2
         End Select
@@ -189,10 +189,10 @@ Partial Public Module mcalcDnvPS
         Select Case responsestiff
             Case 0 To 3, 6
                 fet = beta * (staw + (sttf / sttw) ^ 2 * staf) * stiffcontact * (sttw / (sth - sttf)) ^ 2 / (staw + 3 * staf)
-                fet = fet + 3.141593F ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
+                fet = fet + GlobalVariables.pi ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
             Case 9
                 fet = beta * (staw + (sttf / sttw) ^ 2 * staf) * stiffcontact * (sttw / (sth - 2 * sttf)) ^ 2 / (staw + 3 * staf)
-                fet = fet + 3.141593F ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
+                fet = fet + GlobalVariables.pi ^ 2 * E * stiz / (staw / 3 + staf) / lks_temp ^ 2
             Case 4 To 5
                 fet = (beta + 2 * (sth / lks_temp) ^ 2) * stiffcontact * (sttw / sth) ^ 2
         End Select
@@ -270,7 +270,7 @@ Partial Public Module mcalcDnvPS
         n1rd = (sta1 * fys + se * t * fyp) / gm / 1000
 
         ' ne is an Euler force from lk/ie, consistent with fe above.
-        ne = 3.141593F ^ 2 * E * ae / (lk / ie) ^ 2 / 1000
+        ne = GlobalVariables.pi ^ 2 * E * ae / (lk / ie) ^ 2 / 1000
 
         mst1rd = wes1 * fys / gm / 1000 ^ 2
         mstrd = wes * fys / gm / 1000 ^ 2
