@@ -664,14 +664,14 @@ Public Module GlobalProfile
     Public Prof160 As sProf
     Public Prof165 As sProf
     ''' <summary>
-    ''' List of Record Dimension  to print in table   sProfRecord  defined in GlobalvVraibales.vb
+    ''' List of Record Dimension  to print in table   sProfRecord  defined in GlobalVariables.vb
     ''' </summary>
     Public sProfRecord As List(Of GlobalVariables.sProfRecord) = New List(Of GlobalVariables.sProfRecord)
     ' ***************************************************************************
     ' -   Read profile list of Steel
     ' ***************************************************************************
     Public Sub ReadProfListSteel()
-        ' read table Profiles  ProfileSteelList.dat  saved by Menu File in ProgramDatafolder
+        ' read table Profiles  ProfListSteel.dat  saved by Menu File in ProgramDatafolder
         Dim dataFile As String
         dataFile = Main.ProgramDatafolder + "ProfListSteel.dat"
         Dim binaryFmt As New BinaryFormatter
@@ -1534,12 +1534,12 @@ Public Module GlobalProfile
     End Sub
 
     ''' <summary>
-    ''' it is called as   GlobalProfileDim.OpenProfListSteel
+    ''' it is called as   GlobalProfile.OpenProfListSteel
     ''' Open profile list of Steel and store into
     ''' List(sProf) ProfListSteel
     ''' </summary>
     Public Sub OpenProfListSteel()
-        ' read table Profiles  ProfileList.dat  saved by Menu File in ProgramDatafolder
+        ' read table Profiles  ProfListSteel.dat  saved by Menu File in ProgramDatafolder
         Dim dataFile As String
         dataFile = DatafolderMain + "ProfListSteel.dat"
         Dim binaryFmt As New BinaryFormatter
