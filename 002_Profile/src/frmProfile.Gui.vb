@@ -134,7 +134,6 @@ Partial Public Class frmProfile
         Select Case prof.Id
             Case 100 To 199
                 tabProf.SelectedIndex = 0
-                Prof.Name = Prof.Name
                 Select Case prof.Id
                     ' Select Case takes the first matching case, so 165 goes to treeBFProf here
                     ' even though it also lies in the 160 to 167 range below.

@@ -87,14 +87,12 @@ Partial Public Class frmProfile
     ''' nonzero width and height, because the Bitmap constructor rejects zero dimensions.
     ''' </summary>
     Public Sub DrawProfilePic(ByRef prof As GlobalProfile.sProf)
-        prof.hmax = prof.hmax
 
         Dim bitmapA As Bitmap = New Bitmap(Pic1.Width, Pic1.Height)
         grA = Graphics.FromImage(bitmapA)
         grA.Clear(Color.White)
         grA.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         FontSize = 8
-        prof.hmax = prof.hmax
         mDrawProfile.DrawProfile(prof, bitmapA, FontSize, grA)
         ' The Graphics is released once drawing is done; the bitmap itself lives on as Pic1's
         ' image.

@@ -56,7 +56,6 @@ Public Module mCalcProf300
 
                 prof.bmax = prof.b
                 prof.hmax = prof.h
-                prof.Ax = prof.Ax
                 prof.staw = prof.Ax
                 prof.ez = prof.h / 2.0
                 ' mm² times kg/m³ divided by 1e6 gives kg/m; 1000 mm² at a density of 7850 kg/m³

@@ -1174,7 +1174,6 @@ Public Class cDrawUtility
 			' vertically on the anchor.
 			Case "R"
 				x += Gap01
-				y = y
 
 			Case "L"
 				x -= rowW + Gap01
@@ -1202,7 +1201,6 @@ Public Class cDrawUtility
 
 			Case "DM"
 				x -= 0.5 * rowW
-				y = y
 
 		End Select
 

@@ -352,7 +352,6 @@ Partial Public Class DnvPsdbInputForm
 				Dim comboValue = comboBoxCell.Value
 				Dim comboIndex = CType(comboBoxCell.DataSource, BindingSource).IndexOf(comboValue)
 				Dim profprof = ProfListSteel(comboIndex)
-				psdbEntry.profPSDB = psdbEntry.profPSDB
 				psdbEntry.profPSDB = profprof
 				dnvPSDBList.Insert(row, psdbEntry)
 				dnvPSDBList.RemoveAt(row + 1)

@@ -62,7 +62,6 @@ Partial Public Class DnvPsdbInputForm
                 ufmax = Math.Max(ufmax, CSng(str))
             Catch ex As Exception
                 str = "NA"
-                ufmax = ufmax
             End Try
             col = col + 1
             If str <= GlobalStipla.ResPSList(i).OS_StShear(4) Then 'tau Nmm2

@@ -15,7 +15,6 @@ Partial Public Module GirderCalculator
         ' The result replaces dnv as a whole, so any field set on dnv before this call is
         ' overwritten by whatever CalcMaterialStipla returns.
         dnv = CalcMaterialStipla(dnv)
-        dnv.fyk = dnv.fyk
         'Karakteristiske flytespenning neste
         dnv.fyk = System.Math.Min(ProfGgird.fyk, dnv.Mat.fyk)
         'Konverterer resultater til dnv-definisjon celer
@@ -68,8 +67,6 @@ Partial Public Module GirderCalculator
             ' The module-level ufMaxB is copied onto dnv here, so it reaches the caller's result.
             ' The other responsecont branch leaves dnv.zz and dnv.UFmaxBuckling unchanged.
             dnv.UFmaxBuckling = ufMaxB
-        Else
-            zz = zz
         End If
         ' Used for dnvg in resultat
         'Calculate some extra ratio and check for design philosophy,

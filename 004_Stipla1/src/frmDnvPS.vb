@@ -43,7 +43,6 @@ Public Class frmDnvPS
         btnDatabase.Visible = False
         Initializing = False
 
-        ProfPSstiff.NameMatStandard = ProfPSstiff.NameMatStandard
 
 
     End Sub

@@ -537,7 +537,6 @@ Partial Public Module mcalcDnvPS
         CalcStiffPlate()
         CalcStiffYield()
         CalcStiffBuck(dnv)
-        dnv.lk = dnv.lk
         ' When responsecont is 0, zz either comes from the optimisation or is reset to 0. zz and
         ' ufMaxB are then copied into dnv. Otherwise dnv.zz and dnv.UFmaxBuckling are not assigned
         ' here and keep their previous values.
@@ -549,8 +548,6 @@ Partial Public Module mcalcDnvPS
             End If
             dnv.zz = GlobalParameter.zz
             dnv.UFmaxBuckling = GlobalParameter.ufMaxB
-        Else
-            GlobalParameter.zz = GlobalParameter.zz
         End If
         ' Built last so that every row reflects the values from this run.
         prepareDetailedResult(dnv)

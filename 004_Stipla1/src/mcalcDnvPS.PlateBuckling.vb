@@ -44,9 +44,7 @@ Partial Public Module mcalcDnvPS
         End If
         ' Only the Automatic setting keeps tautf; any other setting removes the tension-field term
         ' from nsd below.
-        If GlobalSetupStipla.SetupStipla.respStiffMethod = stiffnerLateelBuckling.Automatic Then
-            GlobalParameter.tautf = GlobalParameter.tautf
-        Else
+        If GlobalSetupStipla.SetupStipla.respStiffMethod <> stiffnerLateelBuckling.Automatic Then
             GlobalParameter.tautf = 0.0
         End If
         Dim ix As Integer

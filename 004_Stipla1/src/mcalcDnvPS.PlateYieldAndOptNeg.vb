@@ -398,28 +398,28 @@ Partial Public Module mcalcDnvPS
             ResNR1 = GlobalParameter.nsd / GlobalParameter.nks1rd - 2 * GlobalParameter.nsd / GlobalParameter.n1rd + (GlobalParameter.m1min + GlobalParameter.nsd * zz) / GlobalParameter.mst1rd / (1 - GlobalParameter.nsd / GlobalParameter.ne) + GlobalParameter.myy
             Dim pnt As GlobalStipla.DnvGraphPoint
             pnt.x = CType(i, Single)
-            pnt.y = CType(ResNR1, Single)
+            pnt.y = ResNR1
             GlobalStipla.uf_1s.Add(pnt)
             ResNR2 = GlobalParameter.nsd / GlobalParameter.nkp1rd + (GlobalParameter.m1min + GlobalParameter.nsd * zz) / GlobalParameter.mp1rd / (1 - GlobalParameter.nsd / GlobalParameter.ne) + GlobalParameter.myy
-            pnt.y = CType(ResNR2, Single)
+            pnt.y = ResNR2
             GlobalStipla.uf_1p.Add(pnt)
             ResNR3 = GlobalParameter.nsd / GlobalParameter.nksrd + (GlobalParameter.m2min - GlobalParameter.nsd * zz) / GlobalParameter.ms2rd / (1 - GlobalParameter.nsd / GlobalParameter.ne) + GlobalParameter.myy
-            pnt.y = CType(ResNR3, Single)
+            pnt.y = ResNR3
             GlobalStipla.uf_2s.Add(pnt)
             ResNR4 = GlobalParameter.nsd / GlobalParameter.nkprd - 2 * GlobalParameter.nsd / GlobalParameter.nrd + (GlobalParameter.m2min - GlobalParameter.nsd * zz) / GlobalParameter.mprd / (1 - GlobalParameter.nsd / GlobalParameter.ne) + GlobalParameter.myy
-            pnt.y = CType(ResNR4, Single)
+            pnt.y = ResNR4
             GlobalStipla.uf_2p.Add(pnt)
             ' Here ufmin serves as scratch space. After these four lines it holds the largest of
             ' the four curve values for this trial.
-            GlobalParameter.ufmin = CType(ResNR1, Single)
-            If ResNR2 > GlobalParameter.ufmin Then GlobalParameter.ufmin = CType(ResNR2, Single)
-            If ResNR3 > GlobalParameter.ufmin Then GlobalParameter.ufmin = CType(ResNR3, Single)
-            If ResNR4 > GlobalParameter.ufmin Then GlobalParameter.ufmin = CType(ResNR4, Single)
+            GlobalParameter.ufmin = ResNR1
+            If ResNR2 > GlobalParameter.ufmin Then GlobalParameter.ufmin = ResNR2
+            If ResNR3 > GlobalParameter.ufmin Then GlobalParameter.ufmin = ResNR3
+            If ResNR4 > GlobalParameter.ufmin Then GlobalParameter.ufmin = ResNR4
             ' The test is strictly smaller, so on equal values the earliest, most negative zz is
             ' kept. Example: trial maxima of 0.95, 0.88 and 0.91 keep 0.88 and its zz.
             If GlobalParameter.ufmin < GlobalParameter.ufmax Then
-                GlobalParameter.ufmax = CType(GlobalParameter.ufmin, Single)
-                GlobalParameter.zz = CType(zz, Single)
+                GlobalParameter.ufmax = GlobalParameter.ufmin
+                GlobalParameter.zz = zz
             End If
         Next
         Return GlobalParameter.ufmax

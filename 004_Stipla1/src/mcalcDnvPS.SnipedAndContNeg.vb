@@ -17,7 +17,6 @@ Partial Public Module mcalcDnvPS
     ''' with its equation reference and slot 4 the bare limit.
     ''' </summary>
     Public Function CalcStiffSnipedPos(ByRef dnv As Globals.GlobalStipla.sStipla)
-        Dim FunctionReturnValue As Single
         Dim uf As Single
         Dim sConc As String
 
@@ -65,12 +64,10 @@ Partial Public Module mcalcDnvPS
 
         ' The function declares no return type, so with Option Strict Off the Single goes back as
         ' Object.
-        FunctionReturnValue = uf
-        Return FunctionReturnValue
+        Return uf
     End Function
 
     Public Function CalcStiffSnipedNeg(ByRef dnv As Globals.GlobalStipla.sStipla)
-        Dim FunctionReturnValue As Single
         Dim uf As Single
         Dim sConc As String
 
@@ -130,13 +127,10 @@ Partial Public Module mcalcDnvPS
         ' this case.
         uf = uf2s
         If uf2p > uf Then uf = uf2p
-        zz = zz
-        FunctionReturnValue = uf
-        Return FunctionReturnValue
+        Return uf
     End Function
 
     Public Function CalcStiffContNeg(ByVal dnv As Globals.GlobalStipla.sStipla)
-        Dim FunctionReturnValue As Single
         Dim uf As Single
         Dim sConc As String
 
@@ -198,8 +192,7 @@ Partial Public Module mcalcDnvPS
         If uf2s > uf Then uf = uf2s
         If uf2p > uf Then uf = uf2p
 
-        FunctionReturnValue = uf
-        Return FunctionReturnValue
+        Return uf
     End Function
 
 End Module

@@ -43,7 +43,6 @@ Partial Public Module mcalcDnvPS
             sigxd = Math.Sqrt(msigxpoint ^ 2 + GlobalParameter.sigy2 ^ 2 - msigxpoint * GlobalParameter.sigy2 + 3 * GlobalParameter.Tau2 ^ 2)
 
             platePoint = "1"
-            sigmad = sigmad
             ' The point with the largest equivalent stress wins, and a tie keeps the earlier
             ' point. platePoint carries that point's number into the report label.
             If sigxd > sigmad Then
