@@ -53,9 +53,6 @@ Public Module GlobalMaterial
                 Dim sv = matList(i).Split(sep)
                 Dim matdat As New sMatDat
                 matdat.fyklist = New List(Of sfyk)
-
-                matdat = New sMatDat
-                matdat.fyklist = New List(Of sfyk)
                 Dim fyk As sfyk
 
 
@@ -71,7 +68,6 @@ Public Module GlobalMaterial
 
                 While sv(2 + k) <> "0/0/0"
 
-                    parts = Nothing
                     parts = sv(2 + k).Split("/"c)
 
                     fyk = New sfyk() With {

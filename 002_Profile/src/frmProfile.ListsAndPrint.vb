@@ -681,7 +681,6 @@ Handles txt201.Validated, txt202.Validated, txt203.Validated, txt204.Validated, 
     ''' Stripes odd rows in Gainsboro while the default drawing does the rest.
     ''' </summary>
     Private Sub lvwProfCap_DrawItem(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DrawListViewItemEventArgs) Handles lvwProfCap.DrawItem
-        e.DrawDefault = True
         ' Draw the default background
         e.DrawDefault = True
 

@@ -16,13 +16,12 @@ Partial Public Module GirderCalculator
         Dim plateWidthEq, totalArea, ua As Single
         Dim L45, psi, hw, kstiff, eps, sFactor, Snrr As Single
         Dim iyrep, zpr, zpn As Single
-        Dim uppp As Single
         ' rho is reused: first as the effective-width factor in the class 4 web blocks, later as
         ' the shear reduction factor.
         Dim rho, hweff, ue, ul, puz, dea, aeff As Single
 
 
-        Dim prolfys, lamp, rFactor, kp, naDist As Single
+        Dim lamp, rFactor, kp, naDist As Single
         Dim ro_c As Single
 
 
@@ -32,8 +31,7 @@ Partial Public Module GirderCalculator
 
         ' rFactor lowers the 72·eps web limit and the 0.83 kstiff bound in the plastic block, and
         ' is the sFactor value for the stockiest webs: 1.2 below 400, 1.05 from 400 up.
-        prolfys = GlobalParameter.fys
-        If prolfys < 400 Then
+        If GlobalParameter.fys < 400 Then
             rFactor = 1.2
         Else
             rFactor = 1.05
@@ -187,7 +185,6 @@ Partial Public Module GirderCalculator
 
                 ' Same slenderness limit and sFactor ranges as for the single-web layouts.
                 If GlobalParameter.sthw / GlobalParameter.sttw < 72 * eps / rFactor Then
-                    uppp = GlobalParameter.sth / (GlobalParameter.sth + GlobalParameter.stb) * GlobalParameter.sta
                     sFactor = 1
                 Else
                     kstiff = 0.011574074074074073 / eps * GlobalParameter.sthw / GlobalParameter.sttw
@@ -198,7 +195,6 @@ Partial Public Module GirderCalculator
                     Else
                         sFactor = 1.37 / (0.7 + kstiff)
                     End If
-                    uppp = 2 * GlobalParameter.sthw * GlobalParameter.sttw
                 End If
             ' Layout 8 has no bottom strip, so ez passes straight from the plate into the two
             ' webs, which start at t.
@@ -213,7 +209,6 @@ Partial Public Module GirderCalculator
                 End If
 
                 If GlobalParameter.sthw / GlobalParameter.sttw < 72 * eps / rFactor Then
-                    uppp = GlobalParameter.sth / (GlobalParameter.sth + GlobalParameter.stb) * GlobalParameter.sta
                     sFactor = 1
                 Else
                     kstiff = 0.011574074074074073 / eps * GlobalParameter.sthw / GlobalParameter.sttw
@@ -224,7 +219,6 @@ Partial Public Module GirderCalculator
                     Else
                         sFactor = 1.37 / (0.7 + kstiff)
                     End If
-                    uppp = 2 * GlobalParameter.sthw * GlobalParameter.sttw
                 End If
 
         End Select

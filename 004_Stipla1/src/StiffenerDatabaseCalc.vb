@@ -58,9 +58,7 @@ Public Module StiffenerDatabaseCalc
     ''' </summary>
     Public Sub CalcDatabaseItem(ByVal dnv As sStipla, ByRef dnvitem As sStipla)
 
-        Dim dnvwork As Object
-        dnvwork = CalcMaterialStipla(dnv)
-        dnv = CType(dnvwork, sStipla)
+        dnv = CalcMaterialStipla(dnv)
 
         dnv.fyk = Math.Min(ProfPSstiff.fyk, dnv.Mat.fyk)
         ConvertdataDNVPSDB(dnv, dnvitem)

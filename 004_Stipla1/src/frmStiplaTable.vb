@@ -20,7 +20,6 @@ Public Class frmStiplaTable
         'The Initializing booleaan is meant to avoid to much repeating this startup procedure 
         'when the window is verry little 
         Initializing = True
-        Initializing = True
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
