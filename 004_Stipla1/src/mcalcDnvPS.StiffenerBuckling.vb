@@ -19,7 +19,7 @@ Partial Public Module mcalcDnvPS
         Dim stiffcontact As Single
         Dim lamdaTors, lks_temp, stTEMP As Single
         Dim mu, phi As Single
-        Dim verlforma As String
+        Dim resultText As String
         Dim mc As Single
 
         ' -2 is below any utilisation, so a factor that no routine below writes cannot win the
@@ -351,8 +351,8 @@ Partial Public Module mcalcDnvPS
         ' The web reduction note appears only when ufv exceeds 0.5, response_shear is 1 and the
         ' ends are continuous.
         If (ufv > 0.5) And response_shear = 1 And responsecont = 0 Then
-            verlforma = " (Webarea reduced by "
-            ResPS.RP_StShear(4) = verlforma & Format(sttwred, "0.0") & " %)"
+            resultText = " (Webarea reduced by "
+            ResPS.RP_StShear(4) = resultText & Format(sttwred, "0.0") & " %)"
         End If
 
 
@@ -391,11 +391,11 @@ Partial Public Module mcalcDnvPS
                 ResPS.RP_StDeform(0) = "Deformation y = 5*psd*(s1+s2)/2*l^4/(384*E*Iyeff) = "
             End If
             If responsecont = 0 Then
-                verlforma = Format(Math.Abs(psd), "0.00") & "*(" & Format(s1, "00") & "+" & Format(s2, "00") & ")/2*"
+                resultText = Format(Math.Abs(psd), "0.00") & "*(" & Format(s1, "00") & "+" & Format(s2, "00") & ")/2*"
             Else
-                verlforma = "5*" & Format(Math.Abs(psd), "0.00") & "*(" & Format(s1, "00") & "+" & Format(s2, "00") & ")/2*"
+                resultText = "5*" & Format(Math.Abs(psd), "0.00") & "*(" & Format(s1, "00") & "+" & Format(s2, "00") & ")/2*"
             End If
-            ResPS.RP_StDeform(1) = verlforma & Format(l, "00") & "^4/(384*E*" & Format(iy_yield, "00.0E+0") & ") = "
+            ResPS.RP_StDeform(1) = resultText & Format(l, "00") & "^4/(384*E*" & Format(iy_yield, "00.0E+0") & ") = "
             ResPS.RP_StDeform(2) = Format(ufDeform, "0.0") & " mm "
             ResPS.RP_StDeform(3) = " ==> l/" & Format(l / ufDeform, "00")
         End If
