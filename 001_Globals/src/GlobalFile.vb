@@ -49,7 +49,7 @@ Public Module GlobalFile
 
         Try
 
-            Dim binary1 As BinaryFormatter = New BinaryFormatter()
+            Dim binary1 As BinaryFormatter = New BinaryFormatter() With {.Binder = New ModelBinder()}
             Using stream1 As New FileStream(Filename, FileMode.Open)
 
                 Main = CType(binary1.Deserialize(stream1), sMain)
@@ -93,7 +93,7 @@ Public Module GlobalFile
     End Sub
 
     Public Sub OpenFile(ByRef fileError As Boolean, Filename As String)
-        Dim binary1 As BinaryFormatter = New BinaryFormatter()
+        Dim binary1 As BinaryFormatter = New BinaryFormatter() With {.Binder = New ModelBinder()}
 
         Try
             Using stream1 As New FileStream(Filename, FileMode.Open)
@@ -147,4 +147,25 @@ Public Module GlobalFile
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' Lets a project or database file bring back only the program's own records, lists and
+    ''' arrays of them, strings and plain numbers. Any other type stops the reading.
+    ''' </summary>
+    Private Class ModelBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            Dim t As Type = Type.GetType(typeName & ", " & assemblyName)
+            If Not IsModelType(t) Then Throw New System.Runtime.Serialization.SerializationException("Unexpected type " & typeName)
+            Return t
+        End Function
+
+        Private Shared Function IsModelType(t As Type) As Boolean
+            If t Is Nothing Then Return False
+            If t.IsArray Then Return IsModelType(t.GetElementType())
+            If t.IsGenericType Then Return t.GetGenericTypeDefinition() Is GetType(List(Of )) AndAlso IsModelType(t.GetGenericArguments()(0))
+            Return t.IsPrimitive OrElse t Is GetType(String) OrElse t.Assembly Is GetType(sMain).Assembly
+        End Function
+    End Class
 End Module
