@@ -205,6 +205,13 @@ Public Class PanelGirderTests
         Enter(g.P2Box, "0.1")
         ' Vsd = p*lm*lg/2 = 0.1 * 3000 * 6000 / 2 / 1000 = 900.0 kN
         Assert.StartsWith("900.0/", GlobalStipla.ResG.RP_GiBuckShear(1))
+        ' the detailed table gives C of Eq 7.36, not Q, once the shear passes taucrg (0 for sniped stiffeners)
+        g.chkContStiff.Checked = False
+        Enter(g.Tau2Box, "150")
+        Dim row = Function(symbol As String) GlobalStipla.dnvG.resDetail1.First(Function(r) r.Symbol = symbol).Value
+        Assert.Equal(Format(GlobalParameter.c, "#0.000"), row("C ="))
+        Assert.NotEqual("0.000", row("C ="))
+        Assert.NotEqual(row("Q ="), row("C ="))
     End Sub
 
     <Fact>

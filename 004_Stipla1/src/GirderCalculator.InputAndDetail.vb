@@ -44,7 +44,7 @@ Partial Public Module GirderCalculator
         dnv.resDetail1.Add(res)
 
         res.Symbol = "C ="
-        res.Value = Format(GlobalParameter.q, "#0.000")
+        res.Value = Format(GlobalParameter.c, "#0.000")
         res.Unit = ""
         res.Comment = "Eq 7.36"
         res.Font = 0
