@@ -119,7 +119,17 @@ Public Class PanelGirderTests
             Choose(CType(input.Controls.Find("cboMat", True)(0), ComboBox), 4)
             Dim dnv = {GlobalStipla.dnvP2, GlobalStipla.dnvPS, GlobalStipla.dnvG}(check.Item1 - GlobalStipla.enumProgram.DnvP2)
             Assert.Equal("S460 / EN 10025-4", dnv.Mat.NameStandard)
-            Assert.Equal(Format(dnv.Mat.fyk, "#0"), CType(input.Controls.Find(check.Item2, True)(0), TextBox).Text)
+            Dim box = CType(input.Controls.Find(check.Item2, True)(0), TextBox)
+            Assert.Equal(Format(dnv.Mat.fyk, "#0"), box.Text)
+            ' a user fyk, another grade, then User again: the box shows the fyk the result takes
+            Dim user = GlobalMaterial.MatSteelData.Keys.ToList().FindIndex(Function(k) k.Contains("User"))
+            Choose(CType(input.Controls.Find("cboMat", True)(0), ComboBox), user)
+            Enter(box, "300")
+            Choose(CType(input.Controls.Find("cboMat", True)(0), ComboBox), 4)
+            Choose(CType(input.Controls.Find("cboMat", True)(0), ComboBox), user)
+            dnv = {GlobalStipla.dnvP2, GlobalStipla.dnvPS, GlobalStipla.dnvG}(check.Item1 - GlobalStipla.enumProgram.DnvP2)
+            Assert.Equal(300.0F, dnv.Mat.fyk)
+            Assert.Equal("300", box.Text)
         Next
     End Sub
 

@@ -371,9 +371,9 @@ Public Class DnvP2CheckForm
 
         If GlobalStipla.dnvP2.Mat.MatData.NameStandard.Contains("User") Then
             FykBox.Enabled = True
-            ' For a "User" grade, the box is filled from GlobalMaterial.MatSteel.Userfyk, not from
-            ' dnvP2.Mat. The value typed later is stored in dnvP2.Mat.Userfyk.
-            FykBox.Text = GlobalMaterial.MatSteel.Userfyk
+            ' For a "User" grade, the box shows dnvP2.Mat.Userfyk, where a typed value is stored
+            ' and which the calculation takes.
+            FykBox.Text = GlobalStipla.dnvP2.Mat.Userfyk
         Else
             FykBox.Enabled = False
             FykBox.Text = Format(GlobalStipla.dnvP2.Mat.fyk, "#0")

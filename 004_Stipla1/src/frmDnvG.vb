@@ -522,7 +522,7 @@ Public Class frmDnvG
         If (GlobalStipla.dnvG.Mat.MatData.NameStandard.Contains("User")) Then
             ' Only fyk can be changed if user defined material
             txtfyk.Enabled = True
-            txtfyk.Text = GlobalMaterial.MatSteel.Userfyk
+            txtfyk.Text = GlobalStipla.dnvG.Mat.Userfyk
 
         Else
             txtfyk.Enabled = False

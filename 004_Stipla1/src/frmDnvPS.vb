@@ -502,7 +502,7 @@ Public Class frmDnvPS
 
     ''' <summary>
     ''' Runs only on a user selection, never when DataSource or SelectedValue is set in code. A user
-    ''' standard shows MatSteel.Userfyk in an editable box; any other standard shows the fyk of
+    ''' standard shows dnvPS.Mat.Userfyk in an editable box; any other standard shows the fyk of
     ''' dnvPS.Mat in a disabled box.
     ''' </summary>
     Private Sub cboMat_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboMat.SelectionChangeCommitted
@@ -514,7 +514,7 @@ Public Class frmDnvPS
         UpdateCalc()
         If dnvPS.Mat.MatData.NameStandard.Contains("User") Then
             txtfyk.Enabled = True
-            txtfyk.Text = CStr(MatSteel.Userfyk)
+            txtfyk.Text = CStr(dnvPS.Mat.Userfyk)
         Else
             txtfyk.Enabled = False
             txtfyk.Text = Format(dnvPS.Mat.fyk, "#0")
