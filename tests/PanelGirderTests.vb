@@ -206,6 +206,8 @@ Public Class PanelGirderTests
         Dim picture = diagram.Pic2.Image
         Enter(ps.txt47, "60")
         Assert.NotSame(picture, diagram.Pic2.Image)
+        ' the picture it replaced is released
+        Assert.Throws(Of ArgumentException)(Function() picture.Width)
         diagram.Close()
     End Sub
 

@@ -54,7 +54,9 @@ Public Class frmDnvPSZ
 
         fGraph.Dispose()
 
+        Dim oldImage As Image = Pic2.Image
         Pic2.Image = Nothing : Pic2.Image = fBit
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
     End Sub
 
