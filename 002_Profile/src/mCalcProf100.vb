@@ -163,11 +163,11 @@ Public Module mCalcProf100
 
         ' Each combined class is the larger of its two inputs, as they stand on prof: ScW=1 with
         ' ScF1y=3 fails the first two tests and passes the third, giving ScN=3.
-        If prof.ScWypos < 2 And prof.ScF1y < 2 Then
+        If prof.ScWy < 2 And prof.ScF1y < 2 Then
             prof.ScMypos = 1
-        ElseIf prof.ScWypos < 3 And prof.ScF1y < 3 Then
+        ElseIf prof.ScWy < 3 And prof.ScF1y < 3 Then
             prof.ScMypos = 2
-        ElseIf prof.ScWypos < 4 And prof.ScF1y < 4 Then
+        ElseIf prof.ScWy < 4 And prof.ScF1y < 4 Then
             prof.ScMypos = 3
         Else
             prof.ScMypos = 4
@@ -246,11 +246,11 @@ Public Module mCalcProf100
 
         End If
 
-        If prof.ScWypos < 2 And prof.ScF1y < 2 Then
+        If prof.ScWy < 2 And prof.ScF1y < 2 Then
             prof.ScMypos = 1
-        ElseIf prof.ScWypos < 3 And prof.ScF1y < 3 Then
+        ElseIf prof.ScWy < 3 And prof.ScF1y < 3 Then
             prof.ScMypos = 2
-        ElseIf prof.ScWypos < 4 And prof.ScF1y < 4 Then
+        ElseIf prof.ScWy < 4 And prof.ScF1y < 4 Then
             prof.ScMypos = 3
         Else
             prof.ScMypos = 4
